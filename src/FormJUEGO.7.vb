@@ -451,7 +451,7 @@ Partial Public Class FormJuego
             ' The counter is incremented before the file name is built, so from 0 the files
             ' alternate between pajaros1 and pajaros2.
             TimeObjArray = TimeObjArray + 1
-            filename = APPpath & "graficos\pajaros" & TimeObjArray & ".bmp"
+            filename = APPpath & "graficos/pajaros" & TimeObjArray & ".bmp"
             If TimeObjArray >= 2 Then TimeObjArray = 0
             DiboPajaro = New Bitmap(Image.FromFile(filename, False))
             Image.IsAlphaPixelFormat(50)
@@ -627,7 +627,7 @@ Partial Public Class FormJuego
             Dim DiboMesa2, DiboMesa5, DiboMesa6 As Bitmap
             Dim alfa3 As Graphics
             Dim filename As String
-            filename = APPpath & "graficos\" & imagen1
+            filename = APPpath & "graficos/" & imagen1
             DiboMesa2 = New Bitmap(Image.FromFile(filename, False))
             DiboMesa2.MakeTransparent(Color.Magenta)
             DiboMesa1 = New Bitmap(OBJdeco1.BackgroundImage)
@@ -636,7 +636,7 @@ Partial Public Class FormJuego
             alfa3.DrawImage(DiboMesa2, 0, 162)
             OBJdeco1.BackgroundImage = DiboMesa1
 
-            filename = APPpath & "graficos\" & imagen2
+            filename = APPpath & "graficos/" & imagen2
             DiboMesa5 = New Bitmap(Image.FromFile(filename, False))
             DiboMesa5.MakeTransparent(Color.Magenta)
             DiboMesa3 = New Bitmap(OBJdeco2.BackgroundImage)
@@ -645,7 +645,7 @@ Partial Public Class FormJuego
             alfa3.DrawImage(DiboMesa5, 0, 162)
             OBJdeco2.BackgroundImage = DiboMesa3
 
-            filename = APPpath & "graficos\" & imagen3
+            filename = APPpath & "graficos/" & imagen3
             DiboMesa6 = New Bitmap(Image.FromFile(filename, False))
             DiboMesa6.MakeTransparent(Color.Magenta)
             DeboMesa4 = New Bitmap(OBJdeco3.BackgroundImage)
@@ -674,7 +674,7 @@ Partial Public Class FormJuego
             Dim DiboMesa2, DiboMesa4 As Bitmap
             Dim alfa3 As Graphics
             Dim filename As String
-            filename = APPpath & "graficos\" & imagen1
+            filename = APPpath & "graficos/" & imagen1
             DiboMesa2 = New Bitmap(Image.FromFile(filename, False))
             DiboMesa2.MakeTransparent(Color.Magenta)
             DiboMesa1 = New Bitmap(OBJdeco1.BackgroundImage)
@@ -683,7 +683,7 @@ Partial Public Class FormJuego
             alfa3.DrawImage(DiboMesa2, 0, 0)
             OBJdeco1.BackgroundImage = DiboMesa1
 
-            filename = APPpath & "graficos\" & imagen2
+            filename = APPpath & "graficos/" & imagen2
             DiboMesa4 = New Bitmap(Image.FromFile(filename, False))
             DiboMesa4.MakeTransparent(Color.Magenta)
             DiboMesa3 = New Bitmap(OBJdeco2.BackgroundImage)

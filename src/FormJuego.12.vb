@@ -24,9 +24,9 @@ Partial Public Class FormJuego
         '--Fase 0
         Select Case fase
             Case 0
-                ' APPpath must end in a backslash, because the literal adds none before
+                ' APPpath must end in a path separator, because the literal adds none before
                 ' "graficos".
-                pathBitmap = APPpath & "graficos\pajaros1.bmp"
+                pathBitmap = APPpath & "graficos/pajaros1.bmp"
                 ' Image.FromFile throws if the file is missing or is not a readable image. The
                 ' list has already been cleared above, so a failure here leaves the phase with no
                 ' objects.
@@ -41,7 +41,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 1
             Case 1
-                pathBitmap = APPpath & "graficos\pajaros1.bmp"
+                pathBitmap = APPpath & "graficos/pajaros1.bmp"
                 ' Phases 0 and 1 place the same single bird object with the same arguments.
                 ' Changing one does not change the other.
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
@@ -53,7 +53,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 3
             Case 3
-                pathBitmap = APPpath & "graficos\pajaros1.bmp"
+                pathBitmap = APPpath & "graficos/pajaros1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '50m-----------------------------------------------------------
@@ -74,7 +74,7 @@ Partial Public Class FormJuego
             Case 4
                 '50m------------------------------------------------------------
                 '0
-                pathBitmap = APPpath & "graficos\laser2.bmp"
+                pathBitmap = APPpath & "graficos/laser2.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 ' In every Case the last argument goes with the picture: 0 with pajaros1, 1 with
@@ -113,7 +113,7 @@ Partial Public Class FormJuego
             Case 5
                 '50m------------------------------------------------------------
                 '0
-                pathBitmap = APPpath & "graficos\laser2.bmp"
+                pathBitmap = APPpath & "graficos/laser2.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 Call MyControlArrayObjetos.AddObjeto(-20, 120, Decorado28, Me, True, 28, 1)
@@ -141,7 +141,7 @@ Partial Public Class FormJuego
             Case 6
                 '50m------------------------------------------------------------
                 '0
-                pathBitmap = APPpath & "graficos\laser2.bmp"
+                pathBitmap = APPpath & "graficos/laser2.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 Call MyControlArrayObjetos.AddObjeto(32, 88, Decorado30, Me, True, 30, 1)
@@ -158,7 +158,7 @@ Partial Public Class FormJuego
                 ' the fire object carries the fuego1 picture while items 0 to 2 keep the laser
                 ' picture.
                 Dim bmObjeto2 As Bitmap
-                pathBitmap2 = APPpath & "graficos\fuego1.bmp"
+                pathBitmap2 = APPpath & "graficos/fuego1.bmp"
                 bmObjeto2 = New Bitmap(System.Drawing.Image.FromFile(pathBitmap2))
                 bmObjeto2.MakeTransparent(Color.Magenta)
                 ' The fire object is the fourth call in this phase, so it is Item(3), not Item(0).
@@ -174,7 +174,7 @@ Partial Public Class FormJuego
             Case 7
                 '50m------------------------------------------------------------
                 '0
-                pathBitmap = APPpath & "graficos\laser2.bmp"
+                pathBitmap = APPpath & "graficos/laser2.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 Call MyControlArrayObjetos.AddObjeto(25, 88, Decorado19, Me, True, 19, 1)
@@ -203,7 +203,7 @@ Partial Public Class FormJuego
             Case 8
                 '50m------------------------------------------------------------
                 '0
-                pathBitmap = APPpath & "graficos\laser2.bmp"
+                pathBitmap = APPpath & "graficos/laser2.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 Call MyControlArrayObjetos.AddObjeto(28, 115, Decorado23, Me, True, 23, 1)
@@ -221,7 +221,7 @@ Partial Public Class FormJuego
                 '--Fase 9
             Case 9
                 '50m------------------------------------------------------------
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -234,7 +234,7 @@ Partial Public Class FormJuego
                 '--Fase 10
             Case 10
                 '50m------------------------------------------------------------
-                pathBitmap = APPpath & "graficos\puente.bmp"
+                pathBitmap = APPpath & "graficos/puente.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -262,7 +262,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 11
             Case 11
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -307,7 +307,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 12
             Case 12
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -345,7 +345,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 13
             Case 13
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -375,7 +375,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 14
             Case 14
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -413,7 +413,7 @@ Partial Public Class FormJuego
                 '-----------------------------------------------------------------------------
                 '--Fase 18
             Case 18
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -471,7 +471,7 @@ Partial Public Class FormJuego
                 ''-----------------------------------------------------------------------------
                 ''--Fase 19
             Case 19
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
@@ -526,7 +526,7 @@ Partial Public Class FormJuego
                 ''-----------------------------------------------------------------------------
                 ''--Fase 20
             Case 20
-                pathBitmap = APPpath & "graficos\fuego1.bmp"
+                pathBitmap = APPpath & "graficos/fuego1.bmp"
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0

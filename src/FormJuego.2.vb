@@ -18,10 +18,10 @@ Partial Public Class FormJuego
     Dim ltrodillo5 As Short = 0
     Dim ctarodillo5 As Short = 0
     ''' <summary>
-    ''' Mid keeps everything up to and including the last backslash, so the result ends in "\" and a
+    ''' Mid keeps everything up to and including the last path separator, so the result ends in one and a
     ''' file name can be appended directly. For example, "C:\Juego\Bruce.exe" becomes "C:\Juego\".
     ''' </summary>
-    Dim APPpath As String = Mid(System.Windows.Forms.Application.ExecutablePath, 1, InStrRev(System.Windows.Forms.Application.ExecutablePath, "\"))
+    Dim APPpath As String = Mid(System.Windows.Forms.Application.ExecutablePath, 1, InStrRev(System.Windows.Forms.Application.ExecutablePath, IO.Path.DirectorySeparatorChar))
     Private WithEvents Decorado24 As System.Windows.Forms.Panel
     Private WithEvents Decorado23 As System.Windows.Forms.Panel
     Private WithEvents Decorado22 As System.Windows.Forms.Panel

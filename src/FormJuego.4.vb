@@ -29,13 +29,13 @@ Partial Public Class FormJuego
         For i = 1 To 16
             ' Files ini1 to ini16 go to panels 17 to 32, and ini17 to ini32 go to panels 1 to 16.
             ' APPpath must end with a path separator for this path to resolve.
-            x = APPpath & "graficos\" & "ini" & i & ".bmp"
+            x = APPpath & "graficos/" & "ini" & i & ".bmp"
             ' The loaded image is copied into a new Bitmap before it is given to the panel.
             fase_img = New Bitmap(Image.FromFile(x, False))
             LoadDecorado(CInt(i + 16), fase_img)
         Next i
         For i = 1 To 16
-            x = APPpath & "graficos\" & "ini" & CInt(i + 16) & ".bmp"
+            x = APPpath & "graficos/" & "ini" & CInt(i + 16) & ".bmp"
             fase_img = New Bitmap(Image.FromFile(x, False))
             LoadDecorado(CInt(i), fase_img)
         Next i
@@ -49,12 +49,12 @@ Partial Public Class FormJuego
         For i = 1 To 16
             ' Same swapped mapping as the menu: file n goes to panel n+16 for n from 1 to 16, and
             ' to panel n-16 for n from 17 to 32.
-            x = APPpath & "graficos\" & "inl" & i & ".bmp"
+            x = APPpath & "graficos/" & "inl" & i & ".bmp"
             fase_img = New Bitmap(Image.FromFile(x, False))
             LoadDecorado(CInt(i + 16), fase_img)
         Next i
         For i = 1 To 16
-            x = APPpath & "graficos\" & "inl" & CInt(i + 16) & ".bmp"
+            x = APPpath & "graficos/" & "inl" & CInt(i + 16) & ".bmp"
             fase_img = New Bitmap(Image.FromFile(x, False))
             LoadDecorado(CInt(i), fase_img)
         Next i
@@ -67,12 +67,12 @@ Partial Public Class FormJuego
         Dim fase_img As Image
         For i = 1 To 16
             ' Same swapped file-to-panel mapping as the menu and story screens.
-            x = APPpath & "graficos\" & "in1" & i & ".bmp"
+            x = APPpath & "graficos/" & "in1" & i & ".bmp"
             fase_img = New Bitmap(Image.FromFile(x, False))
             LoadDecorado(CInt(i + 16), fase_img)
         Next i
         For i = 1 To 16
-            x = APPpath & "graficos\" & "in1" & CInt(i + 16) & ".bmp"
+            x = APPpath & "graficos/" & "in1" & CInt(i + 16) & ".bmp"
             fase_img = New Bitmap(Image.FromFile(x, False))
             LoadDecorado(CInt(i), fase_img)
         Next i
@@ -172,6 +172,13 @@ Partial Public Class FormJuego
         If Not cancion.Playing Then cancion.Play()
     End Sub
 
+    ''' <summary>
+    ''' Plays sound numero from its file beside the program, sonido1.wav to sonido20.wav.
+    ''' </summary>
+    Private Sub playsonido(ByVal numero As Int16)
+        Call New cSound().playSound("sonido" & numero & ".wav")
+    End Sub
+
     Private Sub puntos(ByVal numero As Int32)
 
         ' The check runs before the points are added, so it fires on the first call made once the
@@ -212,6 +219,17 @@ Partial Public Class FormJuego
             ' GrabaPuntos is cleared every time the digits are redrawn.
             GrabaPuntos = 0
 
+    End Sub
+
+    ''' <summary>
+    ''' One more life and its icon, once a game; vida1 to vida3 show the lives in reserve.
+    ''' </summary>
+    Private Sub VidaExtra()
+        miVidaExtra = True
+        Vidas += 1
+        vida3.Visible = Vidas > 3
+        vida2.Visible = Vidas > 2
+        vida1.Visible = Vidas > 1
     End Sub
 
     Private Sub Posicionamientos()

@@ -190,11 +190,11 @@ Partial Public Class FormJuego
 		' On stage 18 panels 17 to 19 use ini01 and the rest use ini02. On stages 19 and 20 all of
 		' panels 17 to 32 use ini02.
 		For i = 1 To 16
-			Depo = "graficos\ini02.bmp"
+			Depo = "graficos/ini02.bmp"
 			
-			If FASE = 18 And i = 1 Then Depo = "graficos\ini01.bmp"
-			If FASE = 18 And i = 2 Then Depo = "graficos\ini01.bmp"
-			If FASE = 18 And i = 3 Then Depo = "graficos\ini01.bmp"
+			If FASE = 18 And i = 1 Then Depo = "graficos/ini01.bmp"
+			If FASE = 18 And i = 2 Then Depo = "graficos/ini01.bmp"
+			If FASE = 18 And i = 3 Then Depo = "graficos/ini01.bmp"
 			
 			Dim OBJ As String
 			OBJ = APPpath & Depo
@@ -207,7 +207,7 @@ Partial Public Class FormJuego
 		' Panels 1 to 16 always use ini01 on boss stages.
 		For i = 1 To 16
 			Dim OBJ As String
-			OBJ = APPpath & "graficos\ini01.bmp"
+			OBJ = APPpath & "graficos/ini01.bmp"
 			imxx = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(OBJ, False))
 			LoadDecorado(i, imxx)
 			
@@ -235,11 +235,11 @@ Partial Public Class FormJuego
 			Dim cadena As String
 			' APPpath must end with a path separator, because the relative path is joined by plain
 			' concatenation. A missing file makes Image.FromFile throw.
-			cadena = APPpath & "graficos\corte1.bmp"
+			cadena = APPpath & "graficos/corte1.bmp"
 			
 			corte1 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			
-			cadena = APPpath & "graficos\corte2.bmp"
+			cadena = APPpath & "graficos/corte2.bmp"
 			corte2 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			corte1.MakeTransparent(System.Drawing.Color.Magenta)
 			corte2.MakeTransparent(System.Drawing.Color.Magenta)
@@ -250,11 +250,11 @@ Partial Public Class FormJuego
 		If bichos1 Is Nothing Then
 			
 			Dim cadena As String
-			cadena = APPpath & "graficos\bicho1.bmp"
+			cadena = APPpath & "graficos/bicho1.bmp"
 			
 			bichos1 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			
-			cadena = APPpath & "graficos\bicho2.bmp"
+			cadena = APPpath & "graficos/bicho2.bmp"
 			bichos2 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			bichos1.MakeTransparent(System.Drawing.Color.Magenta)
 			bichos2.MakeTransparent(System.Drawing.Color.Magenta)
@@ -264,11 +264,11 @@ Partial Public Class FormJuego
 		If bola1 Is Nothing Then
 			
 			Dim cadena As String
-			cadena = APPpath & "graficos\bola1.bmp"
+			cadena = APPpath & "graficos/bola1.bmp"
 			
 			bola1 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			
-			cadena = APPpath & "graficos\bola2.bmp"
+			cadena = APPpath & "graficos/bola2.bmp"
 			bola2 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			bola1.MakeTransparent(System.Drawing.Color.Magenta)
 			bola2.MakeTransparent(System.Drawing.Color.Magenta)
@@ -279,19 +279,19 @@ Partial Public Class FormJuego
 		If fuego0 Is Nothing Then
 			
 			Dim cadena As String
-			cadena = APPpath & "graficos\fuego0.bmp"
+			cadena = APPpath & "graficos/fuego0.bmp"
 			fuego0 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			fuego0.MakeTransparent(System.Drawing.Color.Magenta)
-			cadena = APPpath & "graficos\fuego1.bmp"
+			cadena = APPpath & "graficos/fuego1.bmp"
 			fuego1 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			fuego1.MakeTransparent(System.Drawing.Color.Magenta)
-			cadena = APPpath & "graficos\fuego2.bmp"
+			cadena = APPpath & "graficos/fuego2.bmp"
 			fuego2 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			fuego2.MakeTransparent(System.Drawing.Color.Magenta)
-			cadena = APPpath & "graficos\fuego3.bmp"
+			cadena = APPpath & "graficos/fuego3.bmp"
 			fuego3 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			fuego3.MakeTransparent(System.Drawing.Color.Magenta)
-			cadena = APPpath & "graficos\fuego4.bmp"
+			cadena = APPpath & "graficos/fuego4.bmp"
 			fuego4 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			fuego4.MakeTransparent(System.Drawing.Color.Magenta)
 		End If
@@ -300,13 +300,13 @@ Partial Public Class FormJuego
 			
 			Dim cadena As String
 			
-			cadena = APPpath & "graficos\laser1.bmp"
+			cadena = APPpath & "graficos/laser1.bmp"
 			laser1 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			laser1.MakeTransparent(System.Drawing.Color.Magenta)
-			cadena = APPpath & "graficos\laser2.bmp"
+			cadena = APPpath & "graficos/laser2.bmp"
 			laser2 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			laser2.MakeTransparent(System.Drawing.Color.Magenta)
-			cadena = APPpath & "graficos\laser3.bmp"
+			cadena = APPpath & "graficos/laser3.bmp"
 			laser3 = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(cadena, False))
 			laser3.MakeTransparent(System.Drawing.Color.Magenta)
 		End If
@@ -372,6 +372,51 @@ Partial Public Class FormJuego
 		' The timers start last, so no tick runs on state that is only partly reset.
 		TempGAME.Start()
 		TOBJETOS.Start()
+	End Sub
+	
+	''' <summary>
+	''' Loads screen n and puts Bruce at the entry that matches the exit he took: a right exit
+	''' enters at the left edge, a left exit at the right, a drop at the top and a climb at the
+	''' bottom. The ninja and the sumo start on the other side, and the screen's song is asked
+	''' for when it changes.
+	''' </summary>
+	Private Sub NuevaPantalla(ByVal n As Short)
+		Dim fases() As ImageList = {Fase1, Fase2, Fase3, Fase4, Fase5, Fase6, Fase7, Fase8, Fase9, Fase10, Fase11, Fase12, Fase13, Fase14, Fase15, Fase16, Fase17}
+		Dim cancionFase As Short = 1
+		SFASE = FASE
+		FASE = n
+		If Not IniciandoJuego Then
+			'comienzo de partida: el mismo sitio que iniciarJUEGO
+			Lbruce = 0
+			Tbruce = 120
+		End If
+		If Lbruce >= 615 Then Lbruce = 0
+		If Lbruce <= -32 Then Lbruce = 600
+		If Tbruce >= 162 Then Tbruce = -160
+		If (SFASE = 4 Or SFASE = 8) And Tbruce <= -200 Then Tbruce = 120
+		BrucePosX = Lbruce
+		BrucePosY = Tbruce
+		NinjaPosX = 560
+		SumoPosX = 500
+		If Lbruce >= 320 Then NinjaPosX = 40 : SumoPosX = 100
+		NinjaPosY = Tbruce
+		SumoPosY = Tbruce
+		IniciarNinja()
+		IniciarSumo()
+		KOninja = False
+		KOsumo = False
+
+		iniciarObjetos(FASE)
+		If FASE <= 17 Then
+			cargarFase(fases(FASE - 1))
+		Else
+			cargarFase(Nothing)
+		End If
+		ActivarFarolas()
+
+		If FASE >= 10 Then cancionFase = 2
+		If FASE >= 15 Then cancionFase = 3
+		If FASE <= 17 And cancionFase <> UltCancion Then SonarCancion = cancionFase
 	End Sub
 	
 	Private Sub FinalizarJuego()

@@ -56,9 +56,9 @@ Partial Public Class FormJuego
             If Pestadopuente = 1 Or Pestadopuente = 2 Then
                 Dim IMGpuente As Bitmap
                 Dim ITEMpuente As Bitmap
-                Dim LOCpuente As String = APPpath & "graficos\puente2.bmp"
+                Dim LOCpuente As String = APPpath & "graficos/puente2.bmp"
                 If Pestadopuente = 1 Then
-                    LOCpuente = APPpath & "graficos\puente.bmp"
+                    LOCpuente = APPpath & "graficos/puente.bmp"
                 End If
                 ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(LOCpuente, False))
                 ITEMpuente.MakeTransparent(Color.Magenta)
@@ -84,7 +84,7 @@ Partial Public Class FormJuego
         ' Uses the same draw-once rule as ObjetosParedes. The image is placed at x 0 of the panel,
         ' offset only by posicionY.
         If Not objetospintados Then
-            Dim ARCHIVO1 As String = APPpath & "graficos\" & imagen1
+            Dim ARCHIVO1 As String = APPpath & "graficos/" & imagen1
 
             IMG1 = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVO1, False))
             IMG1.MakeTransparent(Color.Magenta)
@@ -127,7 +127,7 @@ Partial Public Class FormJuego
                 ContBichoFinal = 0
             End If
 
-            Dim ARCHIVO1 As String = APPpath & "graficos\" & imagen
+            Dim ARCHIVO1 As String = APPpath & "graficos/" & imagen
 
             Dim IMG1pintar As Bitmap
             IMG1pintar = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVO1, False))
@@ -216,7 +216,7 @@ Partial Public Class FormJuego
         ' every wall of the level, so ObjetoPintado has to match the number of draw calls in that
         ' pass. If it is lower, walls called later in the same pass are not drawn.
         If Not objetospintados Then
-            Dim ARCHIVO1 As String = APPpath & "graficos\" & imagen1
+            Dim ARCHIVO1 As String = APPpath & "graficos/" & imagen1
 
             ' Magenta pixels become transparent, so only the wall shape is laid over a copy of the
             ' panel background.
@@ -569,6 +569,12 @@ Partial Public Class FormJuego
         End Select
 
     End Sub
+    ''' <summary>
+    ''' Frees the bitmap copies that each frame leaves behind.
+    ''' </summary>
+    Private Sub ReciclarMemoria()
+        GC.Collect()
+    End Sub
     Private Function ObjetoGO(ByVal OBJdecorado As System.Drawing.Image, ByVal PanelRefresco As Panel)
 
 
@@ -579,7 +585,7 @@ Partial Public Class FormJuego
         If ctObjeto >= 5 And ctObjeto <= 15 Then
             Dim ITEMpuente As Bitmap
             Dim IMGpuente As Bitmap
-            Dim LOCpuente As String = APPpath & "graficos\goo.bmp"
+            Dim LOCpuente As String = APPpath & "graficos/goo.bmp"
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(LOCpuente, False))
             ITEMpuente.MakeTransparent(Color.Magenta)
             IMGpuente = New Bitmap(OBJdecorado)
@@ -632,7 +638,7 @@ Partial Public Class FormJuego
             Dim IMG1paint As Bitmap
             Dim IMG3 As Bitmap
             Dim grafico3 As Graphics
-            Dim ARCHIVOgo1 As String = APPpath & "graficos\G_O1.bmp"
+            Dim ARCHIVOgo1 As String = APPpath & "graficos/G_O1.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo1, False))
@@ -651,7 +657,7 @@ Partial Public Class FormJuego
 
 
             '2
-            Dim ARCHIVOgo2 As String = APPpath & "graficos\G_O2.bmp"
+            Dim ARCHIVOgo2 As String = APPpath & "graficos/G_O2.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo2, False))
@@ -667,7 +673,7 @@ Partial Public Class FormJuego
             ARCHIVOgo2 = Nothing
 
             '3
-            Dim ARCHIVOgo3 As String = APPpath & "graficos\G_O3.bmp"
+            Dim ARCHIVOgo3 As String = APPpath & "graficos/G_O3.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo3, False))
@@ -685,7 +691,7 @@ Partial Public Class FormJuego
             Dim IMG4 As Bitmap
             Dim grafico4 As Graphics
             '4
-            Dim ARCHIVOgo4 As String = APPpath & "graficos\G_O4.bmp"
+            Dim ARCHIVOgo4 As String = APPpath & "graficos/G_O4.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo4, False))
@@ -703,7 +709,7 @@ Partial Public Class FormJuego
             Dim IMG5 As Bitmap
             Dim grafico5 As Graphics
             '5
-            Dim ARCHIVOgo5 As String = APPpath & "graficos\G_O5.bmp"
+            Dim ARCHIVOgo5 As String = APPpath & "graficos/G_O5.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo5, False))
@@ -721,7 +727,7 @@ Partial Public Class FormJuego
             Dim IMG6 As Bitmap
             Dim grafico6 As Graphics
             '6
-            Dim ARCHIVOgo6 As String = APPpath & "graficos\G_O6.bmp"
+            Dim ARCHIVOgo6 As String = APPpath & "graficos/G_O6.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo6, False))
@@ -739,7 +745,7 @@ Partial Public Class FormJuego
             Dim IMG7 As Bitmap
             Dim grafico7 As Graphics
             '7
-            Dim ARCHIVOgo7 As String = APPpath & "graficos\G_O7.bmp"
+            Dim ARCHIVOgo7 As String = APPpath & "graficos/G_O7.bmp"
 
 
             ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo7, False))
@@ -769,5 +775,23 @@ Partial Public Class FormJuego
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Takes a life. With one left Bruce revives at BrucePosX, BrucePosY and it returns False;
+    ''' with none it asks for the game-over song and returns True.
+    ''' </summary>
+    Private Function RestarVida() As Boolean
+        Vidas -= 1
+        vida3.Visible = Vidas > 3
+        vida2.Visible = Vidas > 2
+        vida1.Visible = Vidas > 1
+        If Vidas > 0 Then
+            BruceResucitado = True
+            GameOver = False
+            Return False
+        End If
+        SonarCancion = 4
+        Return True
+    End Function
 
 End Class

@@ -10,14 +10,14 @@ Public Class cSound
     Sub playSound(ByVal filename As String)
 
         Dim directorio As String
-        ' Keeps the folder with its trailing backslash, so sound files are looked up beside
+        ' Keeps the folder with its trailing path separator, so sound files are looked up beside
         ' the program.
-        directorio = Mid$(Application.ExecutablePath, 1, InStrRev(Application.ExecutablePath, "\"))
+        directorio = Mid$(Application.ExecutablePath, 1, InStrRev(Application.ExecutablePath, IO.Path.DirectorySeparatorChar))
         ' A missing file is skipped and no exception is raised.
-        If System.IO.File.Exists((directorio & "\" & filename)) Then  'comprueba si existe
+        If System.IO.File.Exists((directorio & "/" & filename)) Then  'comprueba si existe
             ' SND_ASYNC returns at once instead of waiting for the sound to end. SND_FILENAME
             ' makes the first argument a file path, so no module handle is passed.
-            WinPlaySound((directorio & "\" & filename), 0, (SND_ASYNC Or SND_FILENAME))
+            WinPlaySound((directorio & "/" & filename), 0, (SND_ASYNC Or SND_FILENAME))
         Else
             'no encuentra el sonido
         End If
@@ -29,9 +29,9 @@ Public Class cSound
     ''' </summary>
     Sub playSound2(ByVal filename As String)
         Dim directorio As String
-        directorio = Mid$(Application.ExecutablePath, 1, InStrRev(Application.ExecutablePath, "\"))
-        If System.IO.File.Exists((directorio & "\" & filename)) Then  'comprueba si existe
-            WinPlaySound2((directorio & "\" & filename), 0, (SND_ASYNC Or SND_FILENAME))
+        directorio = Mid$(Application.ExecutablePath, 1, InStrRev(Application.ExecutablePath, IO.Path.DirectorySeparatorChar))
+        If System.IO.File.Exists((directorio & "/" & filename)) Then  'comprueba si existe
+            WinPlaySound2((directorio & "/" & filename), 0, (SND_ASYNC Or SND_FILENAME))
         Else
             'no encuentra el sonido
         End If

@@ -14,3 +14,15 @@ Public Class MediaException
     End Function
 
 End Class
+
+Module Programa
+
+    ''' <summary>
+    ''' InitializeComponent leaves the form disabled, and a disabled form gets no key, so it is
+    ''' enabled before it runs.
+    ''' </summary>
+    Sub Main()
+        Application.Run(New FormJuego With {.Enabled = True})
+    End Sub
+
+End Module
