@@ -389,6 +389,7 @@ Partial Public Class FormJuego
 			'comienzo de partida: el mismo sitio que iniciarJUEGO
 			Lbruce = 0
 			Tbruce = 120
+			iniciarFarolas()
 		End If
 		If Lbruce >= 615 Then Lbruce = 0
 		If Lbruce <= -32 Then Lbruce = 600

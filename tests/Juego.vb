@@ -22,6 +22,22 @@ Module Juego
         Return juego
     End Function
 
+    Function Partida() As FormJuego
+        Dim juego As FormJuego = Abrir()
+        Pulsar(juego, Keys.Space)
+        Return juego
+    End Function
+
+    ''' <summary>Bruce at l, t on screen fase, holding tecla for one tick of the game.</summary>
+    Sub Andar(ByVal juego As FormJuego, ByVal fase As Short, ByVal l As Short, ByVal t As Short, ByVal tecla As Keys)
+        Poner(juego, "FASE", fase)
+        Poner(juego, "Lbruce", l)
+        Poner(juego, "Tbruce", t)
+        Mantener(juego, tecla)
+        Tics(juego, 1)
+        Soltar(juego, tecla)
+    End Sub
+
     Sub Pulsar(ByVal juego As FormJuego, ByVal tecla As Keys)
         Mantener(juego, tecla)
         Soltar(juego, tecla)

@@ -1,22 +1,6 @@
 ''' <summary>A game from Space on the menu: screens, fights, lives, score and the boss (jobs 6 to 15).</summary>
 Public Class JuegoTests
 
-    Private Shared Function Partida() As FormJuego
-        Dim juego As FormJuego = Abrir()
-        Pulsar(juego, Keys.Space)
-        Return juego
-    End Function
-
-    ''' <summary>Bruce at l, t on screen fase, holding tecla for one tick of the game.</summary>
-    Private Shared Sub Andar(ByVal juego As FormJuego, ByVal fase As Short, ByVal l As Short, ByVal t As Short, ByVal tecla As Keys)
-        Poner(juego, "FASE", fase)
-        Poner(juego, "Lbruce", l)
-        Poner(juego, "Tbruce", t)
-        Mantener(juego, tecla)
-        Tics(juego, 1)
-        Soltar(juego, tecla)
-    End Sub
-
     <Fact>
     Sub EspacioEmpiezaEnLaPantalla1ConTresVidas()
         Using juego As FormJuego = Partida()
@@ -76,9 +60,9 @@ Public Class JuegoTests
     <Fact>
     Sub UnaPatadaAlNinjaPuntuaYLoDejaKO()
         Using juego As FormJuego = Partida()
-            Poner(juego, "Lninja", 140)
+            Poner(juego, "Lninja", 360)
             Poner(juego, "Tninja", 120)
-            Poner(juego, "Lbruce", 100)
+            Poner(juego, "Lbruce", 320)
             Mantener(juego, Keys.Right)
             Mantener(juego, Keys.Space)
             Tics(juego, 4)
