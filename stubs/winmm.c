@@ -115,7 +115,7 @@ int mciSendString(const char *command, char *ret, int size, void *callback)
             }
             fclose(f);
         }
-    } else if (sscanf(command, "%*s %63s %15s", alias, item) >= 1 && (i = find(alias)) < 0) {
+    } else if (sscanf(command, "%*s %63s %15s", alias, item) < 1 || (i = find(alias)) < 0) {
         error = MCIERR_INVALID_DEVICE_NAME;
     } else if (!strcmp(verb, "play")) {
         abiertos[i].playing = 1;
