@@ -114,7 +114,7 @@ Public Class AddFarolas
         ' An empty list does nothing. itemREM is 1-based here, like the names. Names of later
         ' items are not renumbered.
         If Count > 0 Then
-            HostForm.Controls.Remove(Me(itemREM - 1))
+            Me(itemREM - 1).Parent.Controls.Remove(Me(itemREM - 1))
             List.RemoveAt(itemREM - 1)
         End If
     End Sub

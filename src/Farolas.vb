@@ -10,6 +10,7 @@ Public Class Farolas
             Graphic = Graphics.FromImage(TempDeco)
             ' The caller's TempDeco is drawn on in place, and that same image is returned.
             Graphic.DrawImage(imagenfarola, x, y)
+            Graphic.Dispose()
             Return TempDeco
         Else
 

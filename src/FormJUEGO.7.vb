@@ -634,6 +634,7 @@ Partial Public Class FormJuego
             DiboMesa1.MakeTransparent(Color.Magenta)
             alfa3 = Graphics.FromImage(DiboMesa1)
             alfa3.DrawImage(DiboMesa2, 0, 162)
+            alfa3.Dispose()
             OBJdeco1.BackgroundImage = DiboMesa1
 
             filename = APPpath & "graficos/" & imagen2
@@ -643,6 +644,7 @@ Partial Public Class FormJuego
             DiboMesa3.MakeTransparent(Color.Magenta)
             alfa3 = Graphics.FromImage(DiboMesa3)
             alfa3.DrawImage(DiboMesa5, 0, 162)
+            alfa3.Dispose()
             OBJdeco2.BackgroundImage = DiboMesa3
 
             filename = APPpath & "graficos/" & imagen3
@@ -652,6 +654,7 @@ Partial Public Class FormJuego
             DeboMesa4.MakeTransparent(Color.Magenta)
             alfa3 = Graphics.FromImage(DeboMesa4)
             alfa3.DrawImage(DiboMesa6, 0, 162)
+            alfa3.Dispose()
             OBJdeco3.BackgroundImage = DeboMesa4
             objetospintados = True
         End If
@@ -681,6 +684,7 @@ Partial Public Class FormJuego
             DiboMesa1.MakeTransparent(Color.Magenta)
             alfa3 = Graphics.FromImage(DiboMesa1)
             alfa3.DrawImage(DiboMesa2, 0, 0)
+            alfa3.Dispose()
             OBJdeco1.BackgroundImage = DiboMesa1
 
             filename = APPpath & "graficos/" & imagen2
@@ -690,6 +694,7 @@ Partial Public Class FormJuego
             DiboMesa3.MakeTransparent(Color.Magenta)
             alfa3 = Graphics.FromImage(DiboMesa3)
             alfa3.DrawImage(DiboMesa4, 0, 0)
+            alfa3.Dispose()
             OBJdeco2.BackgroundImage = DiboMesa3
             objetospintados = True
         End If

@@ -363,7 +363,7 @@ Partial Public Class FormJuego
         For L = 0 To MyControlArray.contador - 1
             MyControlArray.Item(L).Dispose()
         Next
-        MyControlArrayObjetos.Clear()
+        MyControlArray.Clear()
     End Sub
 
 End Class

@@ -65,6 +65,9 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(0, 15, Decorado30, Me, True, 30, 0)
                 Call MyControlArrayObjetos.AddObjeto(0, 10, Decorado28, Me, True, 28, 0)
                 CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
                 ' Setting the local to Nothing only drops this method's reference. The controls
                 ' that received the Bitmap keep showing it. Cases 18 to 20 skip this step with the
                 ' same result, because the local goes out of scope at End Sub.

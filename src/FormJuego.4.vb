@@ -242,7 +242,7 @@ Partial Public Class FormJuego
             Tsumo = 1000
             KOsumo = True
             Lninja = 1000
-            Tsumo = 1000
+            Tninja = 1000
             KOninja = True
             KoBruce = True
         End If
@@ -252,7 +252,7 @@ Partial Public Class FormJuego
             Tsumo = 1000
             KOsumo = True
             Lninja = 1000
-            Tsumo = 1000
+            Tninja = 1000
             KOninja = True
 
             ' In the lift stage each band nudges Bruce one pixel per call while his T and L are

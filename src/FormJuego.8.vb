@@ -99,6 +99,7 @@ Partial Public Class FormJuego
             IMG2.MakeTransparent(Color.Magenta)
             grafico = Graphics.FromImage(IMG2)
             grafico.DrawImage(IMG1, 0, posicionY)
+            grafico.Dispose()
             OBJdeco1.BackgroundImage = IMG2
             ObjetosaPintar += 1
             If ObjetosaPintar >= ObjetoPintado Then
@@ -140,6 +141,7 @@ Partial Public Class FormJuego
             ' The boss is drawn at Lbichofinal, 40 + Tbichofinal on a copy, so hostimagen keeps
             ' its own pixels.
             grafico.DrawImage(IMG1pintar, 0 + Lbichofinal, 40 + Tbichofinal)
+            grafico.Dispose()
 
             ' Entry phase: in FASE 18 or 19, once the hero reaches x 400 and SFASE is not 19, the
             ' boss slides right 1 px per call up to 100. No hits are tested during this phase.
@@ -227,6 +229,7 @@ Partial Public Class FormJuego
             IMG2.MakeTransparent(Color.Magenta)
             grafico = Graphics.FromImage(IMG2)
             grafico.DrawImage(IMG1, 0, posicionY)
+            grafico.Dispose()
             OBJdeco1.BackgroundImage = IMG2
             ObjetosaPintar += 1
             If ObjetosaPintar >= ObjetoPintado Then
@@ -338,7 +341,7 @@ Partial Public Class FormJuego
                 End If
                 'End de posicion pared cueva
             Case "5"
-                If FarolasCogidas < 201 Then
+                If FarolasCogidas < 202 Then
                     ObjetosParedes("murocueva.bmp", 4, 40, Decorado5, 1)
                 End If
 

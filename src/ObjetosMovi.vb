@@ -124,7 +124,7 @@ Public Class ObjetosMovi
         ' Unlike the lamp list, itemREM is 0-based here, so Remove(0) drops the picture named
         ' "1".
         If Count > 0 Then
-            HostForm2.Controls.Remove(Me(itemREM))
+            Me(itemREM).Parent.Controls.Remove(Me(itemREM))
             List.RemoveAt(itemREM)
         End If
     End Sub

@@ -33,6 +33,7 @@ Public Class ArranqueTests
             Assert.Equal(0S, Leer(juego, "FASE"))
             Assert.Equal(menu, Fondo(juego, 1))
             Assert.False(CType(Leer(juego, "TempGAME"), Timer).Enabled)
+            Assert.Equal(0, CType(Leer(juego, "MyControlArray"), AddFarolas).Count)
         End Using
     End Sub
 

@@ -54,6 +54,12 @@ Public Class JuegoTests
             Assert.Equal(1S, Leer(juego, "FASE"))
             Assert.Equal(120S, Leer(juego, "BrucePosY"))
             Assert.Equal(4S, Leer(juego, "SFASE"))
+
+            Andar(juego, 2, 612, -80, Keys.Right)
+            Assert.Equal(3S, Leer(juego, "FASE"))
+            Dim pajaros As ObjetosMovi = CType(Leer(juego, "MyControlArrayObjetos"), ObjetosMovi)
+            Assert.Equal(4, pajaros.Count)
+            Assert.All(pajaros.Cast(Of PictureBox)(), Sub(pajaro) Assert.NotNull(pajaro.BackgroundImage))
         End Using
     End Sub
 
