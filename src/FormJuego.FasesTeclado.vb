@@ -313,8 +313,6 @@ Partial Public Class FormJuego
 	End Sub
 	
 	Private Sub iniciarJUEGO()
-		Dim Respuesta As Boolean
-		Respuesta = True
 
 		BichoFinalMuerto = False
 		KObichofinal = False
@@ -358,7 +356,7 @@ Partial Public Class FormJuego
 		
 		ctObjeto = 0
 		
-		If TodaPantalla = Respuesta Then
+		If TodaPantalla = True Then
 			resChanger.changeRes(800, 600)
 			Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
 			Me.WindowState = FormWindowState.Maximized
@@ -480,8 +478,6 @@ Partial Public Class FormJuego
 	
 	
 	Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-		Dim respuesta As Boolean
-		respuesta = True
 		If e.KeyCode = System.Windows.Forms.Keys.Tab Then
 			CargarMenu()
 		End If
@@ -525,7 +521,7 @@ Partial Public Class FormJuego
 		
 		' While Bruce is knocked out, only the menu, full-screen, story, song and start keys above
 		' are handled. Movement and attacks are ignored.
-		If KoBruce = respuesta Then Exit Sub
+		If KoBruce = True Then Exit Sub
 		
 		
 		If e.KeyCode = System.Windows.Forms.Keys.Q Or e.KeyCode = System.Windows.Forms.Keys.Up Then
@@ -567,10 +563,10 @@ Partial Public Class FormJuego
 		If e.KeyCode = System.Windows.Forms.Keys.Space Or e.KeyCode = System.Windows.Forms.Keys.ControlKey Then
 			If FASE > 0 Then 'no FASE de menus
 				If patada = False And BruceenBarra = False Then
-					If der = respuesta Or izq = respuesta Then
+					If der = True Or izq = True Then
 						patada = True
 						playsonido(7)
-					ElseIf punhoOFF = respuesta And punho = False And BruceenBarra = False And TempPunho >= 30 Then 
+					ElseIf punhoOFF = True And punho = False And BruceenBarra = False And TempPunho >= 30 Then 
 						TempPunho = TempPunho + 1
 						punho = True
 						TempPunho = 0
@@ -623,8 +619,6 @@ Partial Public Class FormJuego
 	End Sub
 	
 	Private Sub BruceEscalera(ByVal bajar As Boolean)
-		Dim respuesta As Boolean
-		respuesta = True
 		
 		' Climbing clears the walk and jump counters, so those animations start fresh after
 		' leaving the ladder.
@@ -649,7 +643,7 @@ Partial Public Class FormJuego
 		
 		' Y grows downward on screen, so climbing down adds 4 px per call and climbing up takes
 		' away 6, which makes climbing up faster.
-		If bajar = respuesta Then
+		If bajar = True Then
 			Tbruce = Tbruce + 4
 		Else
 			Tbruce = Tbruce - 6
@@ -657,8 +651,6 @@ Partial Public Class FormJuego
 	End Sub
 	
 	Private Sub SumoEscalera(ByVal Sumobajar As Boolean)
-		Dim respuesta As Boolean
-		respuesta = True
 		
 		
 		MoveSumo = 0
@@ -678,7 +670,7 @@ Partial Public Class FormJuego
 			SumoMEscalera = 0
 		End If
 		
-		If Sumobajar = respuesta Then
+		If Sumobajar = True Then
 			Tsumo = Tsumo + 2
 		Else
 			Tsumo = Tsumo - 3
@@ -686,8 +678,6 @@ Partial Public Class FormJuego
 	End Sub
 	
 	Private Sub damagePINCHOS()
-		Dim respuesta As Boolean
-		respuesta = True
 		
 		
 		' Energy already below zero means Bruce is down, so the spikes do not hit him again.
@@ -701,7 +691,7 @@ Partial Public Class FormJuego
 		Lbruce = Lbruce - 2
 		
 		
-		If bruceFlip = respuesta Then
+		If bruceFlip = True Then
 			BruceImage.RotateFlip(System.Drawing.RotateFlipType.RotateNoneFlipX)
 			Lbruce = Lbruce + 4
 		End If

@@ -7,35 +7,34 @@ Partial Public Class FormJuego
 #End Region
 
     Private Sub BRUCEenKO()
-        Dim tt As Boolean : tt = True
         BruceResucitar = BruceResucitar + 1
         ' The counter runs on every call, knocked out or not, and wrapping at 150 is what ends the
         ' knockout; on that tick none of the lines below act.
         If BruceResucitar >= 150 Then BruceResucitar = 0 : KoBruce = False
         ' Frames by tick: 1 to 25 image 13, 26 to 39 image 9, 40 to 45 image 10, then 14 and 15
         ' alternating every ten ticks, 100 to 120 image 14, 121 to 149 image 16.
-        If KoBruce = tt And BruceResucitar <= 25 Then BruceImage = SpriteBruce.Images(13) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 25 And BruceResucitar < 40 Then BruceImage = SpriteBruce.Images(9) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 39 And BruceResucitar < 46 Then BruceImage = SpriteBruce.Images(10) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 45 And BruceResucitar < 50 Then
+        If KoBruce = True And BruceResucitar <= 25 Then BruceImage = SpriteBruce.Images(13) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 25 And BruceResucitar < 40 Then BruceImage = SpriteBruce.Images(9) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 39 And BruceResucitar < 46 Then BruceImage = SpriteBruce.Images(10) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 45 And BruceResucitar < 50 Then
             BruceImage = SpriteBruce.Images(14)
             If BruceResucitar = 46 Then playsonido(3)
-            If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+            If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
         End If
-        If KoBruce = tt And BruceResucitar > 49 And BruceResucitar < 60 Then BruceImage = SpriteBruce.Images(15) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 59 And BruceResucitar < 70 Then BruceImage = SpriteBruce.Images(14) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 69 And BruceResucitar < 80 Then BruceImage = SpriteBruce.Images(15) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 79 And BruceResucitar < 90 Then BruceImage = SpriteBruce.Images(14) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 89 And BruceResucitar < 100 Then BruceImage = SpriteBruce.Images(15) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 99 And BruceResucitar < 121 Then BruceImage = SpriteBruce.Images(14) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
-        If KoBruce = tt And BruceResucitar > 120 Then BruceImage = SpriteBruce.Images(16) : If bruceFlip = tt Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 49 And BruceResucitar < 60 Then BruceImage = SpriteBruce.Images(15) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 59 And BruceResucitar < 70 Then BruceImage = SpriteBruce.Images(14) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 69 And BruceResucitar < 80 Then BruceImage = SpriteBruce.Images(15) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 79 And BruceResucitar < 90 Then BruceImage = SpriteBruce.Images(14) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 89 And BruceResucitar < 100 Then BruceImage = SpriteBruce.Images(15) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 99 And BruceResucitar < 121 Then BruceImage = SpriteBruce.Images(14) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        If KoBruce = True And BruceResucitar > 120 Then BruceImage = SpriteBruce.Images(16) : If bruceFlip = True Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
         ' Game over is decided only on ticks 121 to 149, after the fall has played.
-        If KoBruce = tt And BruceResucitar > 120 Then If EnergyBruce <= 0 Then GameOver = True
+        If KoBruce = True And BruceResucitar > 120 Then If EnergyBruce <= 0 Then GameOver = True
         ' Ticks 1 to 40 push him 2 pixels per tick away from his facing, 80 pixels in all.
-        If KoBruce = tt And bruceFlip = False And BruceResucitar <= 40 Then Lbruce = Lbruce - 2
-        If KoBruce = tt And bruceFlip = tt And BruceResucitar <= 40 Then Lbruce = Lbruce + 2
+        If KoBruce = True And bruceFlip = False And BruceResucitar <= 40 Then Lbruce = Lbruce - 2
+        If KoBruce = True And bruceFlip = True And BruceResucitar <= 40 Then Lbruce = Lbruce + 2
         ' Ticks 1 to 25 raise him 3 pixels per tick, 75 pixels in all.
-        If KoBruce = tt And BruceResucitar <= 25 Then Tbruce = Tbruce - 3
+        If KoBruce = True And BruceResucitar <= 25 Then Tbruce = Tbruce - 3
     End Sub
     Private Sub IniciarSumo()
         SumoImage = SpriteSumo.Images(0)
@@ -50,7 +49,6 @@ Partial Public Class FormJuego
         lsumoTEMP = 500
     End Sub
     Private Sub GolpeaNinja()
-        Dim tt As Boolean : tt = True
         If NinjaGolpe = False Then
             TempoNinja = 0
             ' FormatNumber with 0 decimals rounds, so tempo is 0 to 30 and is 1 only for Rnd*30 in
@@ -58,21 +56,21 @@ Partial Public Class FormJuego
             ' reaches CShort.
             Dim tempo As Short = CShort(FormatNumber(Rnd() * 30, 0))
             Dim azar As Short = CShort(FormatNumber(Rnd() * 200, 0))
-            If Radio(Lbruce, Tbruce, Lninja, Tninja, 70, 70) = True Then NinjaGolpe = tt
-            If NinjaGolpe = tt And tempo <> 1 Then NinjaGolpe = False
+            If Radio(Lbruce, Tbruce, Lninja, Tninja, 70, 70) = True Then NinjaGolpe = True
+            If NinjaGolpe = True And tempo <> 1 Then NinjaGolpe = False
             ' About one roll in 200 starts an attack even when the hero is far away.
             If azar = 1 Then NinjaGolpe = True
-            If KoBruce = tt Then NinjaGolpe = False
+            If KoBruce = True Then NinjaGolpe = False
         End If
-        If KOninja = tt Then NinjaGolpe = False
+        If KOninja = True Then NinjaGolpe = False
         If NinjaGolpe = False Then Exit Sub
         ' The attack is dropped on any tick where Estado.Objetos reports "ENERGIA" at the ninja's
         ' spot.
         If Estado.Objetos(FASE, Lninja, Tninja) = "ENERGIA" Then NinjaGolpe = False
-        If NinjaGolpe = tt Then
+        If NinjaGolpe = True Then
             TempoNinja = TempoNinja + 1
             If TempoNinja < 11 Then NinjaImage = SpriteNinja.Images(9)
-            If NinjaFlip = tt Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+            If NinjaFlip = True Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             MoveNinja = 0 'PARE NINJA
             If TempoNinja > 10 And TempoNinja < 21 Then
                 NinjaImage = SpriteNinja.Images(11)
@@ -80,13 +78,13 @@ Partial Public Class FormJuego
                 If abj = False Then Tninja = Tninja - 3 : ctarodillo = 0
                 ' In a one-line If everything after the colon belongs to Then, so the left move
                 ' happens only when flipped.
-                If NinjaFlip = tt Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lninja = Lninja - 2
+                If NinjaFlip = True Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lninja = Lninja - 2
                 If NinjaFlip = False Then Lninja = Lninja + 2
                 MoveNinja = 0 'PARE NINJA
             End If
             If TempoNinja > 20 Then
                 NinjaImage = SpriteNinja.Images(12)
-                If NinjaFlip = tt Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lninja = Lninja - 2
+                If NinjaFlip = True Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lninja = Lninja - 2
                 If NinjaFlip = False Then Lninja = Lninja + 2
                 MoveNinja = 0 'PARE NINJA
                 ' This hit box is 30 each way, tighter than the 70 used to start the attack.
@@ -101,7 +99,6 @@ Partial Public Class FormJuego
         End If
     End Sub
     Private Sub GolpeaSumo()
-        Dim tt As Boolean : tt = True
         If SumoGolpe = False Then
             TempoSumo = 0
             Dim tempo As Short = CShort(FormatNumber(Rnd() * 30, 0))
@@ -110,30 +107,30 @@ Partial Public Class FormJuego
             ' Facing is frozen when the attack is rolled, so the sumo keeps charging the same way
             ' even if SumoFlip changes mid-attack.
             TempSumoFlip = SumoFlip
-            If Radio(Lbruce, Tbruce, Lsumo, Tsumo, 70, 70) = True Then SumoGolpe = tt
-            If SumoGolpe = tt And tempo <> 1 Then SumoGolpe = False
+            If Radio(Lbruce, Tbruce, Lsumo, Tsumo, 70, 70) = True Then SumoGolpe = True
+            If SumoGolpe = True And tempo <> 1 Then SumoGolpe = False
             If azar = 1 Then SumoGolpe = True
-            If KoBruce = tt Then SumoGolpe = False
+            If KoBruce = True Then SumoGolpe = False
         End If
-        If KOsumo = tt Then SumoGolpe = False
+        If KOsumo = True Then SumoGolpe = False
         If SumoGolpe = False Then Exit Sub
         If Estado.Objetos(FASE, Lsumo, Tsumo) = "ENERGIA" Then SumoGolpe = False
-        If SumoGolpe = tt Then
+        If SumoGolpe = True Then
             TempoSumo = TempoSumo + 1
             If TempoSumo < 11 Then SumoImage = SpriteSumo.Images(3)
-            If TempSumoFlip = tt Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+            If TempSumoFlip = True Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             MoveSumo = 0 'PARE Sumo
             If TempoSumo > 10 And TempoSumo < 28 Then
                 If TempoSumo = 11 Then playsonido(4)
                 SumoImage = SpriteSumo.Images(9)
                 If abj = False Then Tsumo = Tsumo - 4
-                If TempSumoFlip = tt Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lsumo = Lsumo - 2
+                If TempSumoFlip = True Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lsumo = Lsumo - 2
                 If TempSumoFlip = False Then Lsumo = Lsumo + 2
                 MoveSumo = 0 'PARE Sumo
             End If
             ' In the strike the sumo moves 2 plus 3 pixels, 5 per tick.
             If TempoSumo > 28 Then
-                If TempSumoFlip = tt Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lsumo = Lsumo - 2
+                If TempSumoFlip = True Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lsumo = Lsumo - 2
                 If TempSumoFlip = False Then Lsumo = Lsumo + 2
                 MoveSumo = 0 'PARE Sumo
                 ' Later lines override earlier ones: ticks 29 to 35 show image 10, 36 to 45 image
@@ -144,7 +141,7 @@ Partial Public Class FormJuego
                 If TempoSumo > 45 Then SumoImage = SpriteSumo.Images(10)
                 If TempoSumo = 50 Then playsonido(5)
                 If TempoSumo > 55 Then SumoImage = SpriteSumo.Images(11)
-                If TempSumoFlip = tt Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lsumo = Lsumo - 3
+                If TempSumoFlip = True Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX) : Lsumo = Lsumo - 3
                 If TempSumoFlip = False Then Lsumo = Lsumo + 3
                 MoveSumo = 0 'PARE Sumo
                 If Radio(Lbruce, Tbruce, Lsumo, Tsumo, 70, 30) = True And TempoSumo > 28 Then
@@ -179,7 +176,6 @@ Partial Public Class FormJuego
     ''' must stay numeric; 0 means idle.
     ''' </summary>
     Private Sub DanoFuego()
-        Dim tt As Boolean : tt = True
         Dim i As Short, aaS As Boolean
         If MyControlArrayObjetos.contador() <= 0 Then Exit Sub
         aaS = False
@@ -281,7 +277,7 @@ Partial Public Class FormJuego
                 End If
                 ' Once anyone is hit, the remaining throwers are not reached this call, so their
                 ' counters do not advance.
-                If aaS = tt Then Exit For
+                If aaS = True Then Exit For
             End If
 
             ' The sumo check lies after that early exit and repeats the thrower test itself, so a

@@ -5,7 +5,6 @@ Partial Public Class FormJuego
     ' MUERTE A LOS ENEMIGOS POR GOLPE LASER
     ' --------------------------------------------
     Private Sub DanoLaser()
-        Const VISIBLE As Boolean = True
         Dim ClickIzquierdo As Boolean
         Dim DanoFauces As Short
         Dim DanoFauces2 As Short
@@ -20,9 +19,8 @@ Partial Public Class FormJuego
         End If
 
         ClickIzquierdo = False
-        Dim A As Integer = 0
 
-        For CFauces = A To (MyControlArrayObjetos.contador - 1)
+        For CFauces = 0 To (MyControlArrayObjetos.contador - 1)
 
             If ((MyControlArrayObjetos.contador <= 0)) Then
                 Exit For
@@ -36,7 +34,7 @@ Partial Public Class FormJuego
                 ' A hit needs AccessibleDescription = 1, a visible control, Left + offset within
                 ' 56 pixels left of Lbruce, and Top from Tbruce - 15 to Tbruce + 40. With Left =
                 ' 100 and offset 30, Lbruce must be from 130 to 186.
-                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lbruce - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lbruce - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tbruce + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tbruce - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = VISIBLE)) Then
+                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lbruce - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lbruce - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tbruce + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tbruce - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     Call BruceDano(10)
                     BruceImage = SpriteBruce.Images(21)
                     ' Rnd gives a value from 0 up to 1, so rounding to Short yields 0 or 1 and the
@@ -58,7 +56,7 @@ Partial Public Class FormJuego
             Else
                 ' Offsets from 1500 up carry 2000 to mark the lower row: AccessibleName 2030 gives
                 ' offset 30, and Top - 174 is compared.
-                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lbruce - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lbruce - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tbruce + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tbruce - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = VISIBLE)) Then
+                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lbruce - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lbruce - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tbruce + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tbruce - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     Call BruceDano(10)
                     BruceImage = SpriteBruce.Images(21)
                     DanoFauces2 = CType(Rnd(2), Short)
@@ -78,7 +76,7 @@ Partial Public Class FormJuego
             ' of taking energy.
             If (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) < 1500) Then
 
-                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lsumo - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lsumo - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tsumo + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tsumo - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = VISIBLE)) Then
+                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lsumo - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lsumo - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tsumo + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tsumo - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     ' Energy is forced to -10, so the check below is always met and image 1 stays.
                     EnergySumo = -(0.5! * 20)
                     KOsumo = True
@@ -95,7 +93,7 @@ Partial Public Class FormJuego
                     ClickIzquierdo = True
                 End If
             Else
-                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lsumo - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lsumo - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tsumo + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tsumo - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = VISIBLE)) Then
+                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lsumo - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lsumo - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tsumo + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tsumo - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     EnergySumo = -(0.5! * 20)
                     KOsumo = True
                     SumoImage = SpriteSumo.Images(1)
@@ -115,7 +113,7 @@ Partial Public Class FormJuego
             ' The ninja is tested against the same laser, after the hero and the sumo.
             If (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) < 1500) Then
 
-                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lninja - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lninja - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tninja + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tninja - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = VISIBLE)) Then
+                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lninja - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lninja - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tninja + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tninja - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     EnergyNinja = -(0.5! * 20)
                     KOninja = True
                     NinjaImage = SpriteNinja.Images(1)
@@ -131,7 +129,7 @@ Partial Public Class FormJuego
                     ClickIzquierdo = True
                 End If
             Else
-                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lninja - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lninja - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tninja + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tninja - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = VISIBLE)) Then
+                If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lninja - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lninja - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tninja + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tninja - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     EnergyNinja = -(0.5! * 20)
                     KOninja = True
                     NinjaImage = SpriteNinja.Images(1)
@@ -159,7 +157,6 @@ Partial Public Class FormJuego
     ' --------------------------------------------------
     Private Sub CogeFarolas()
 
-        Const VISIBLE As Boolean = True
         Dim ClickIzquierdo As Boolean
         Dim FARO As Short
 
@@ -167,11 +164,10 @@ Partial Public Class FormJuego
             Exit Sub
         End If
         ClickIzquierdo = False
-        Dim A As Integer = 0
 
         ' The upper bound is read once, before the loop starts, so the list must not shrink while
         ' the loop keeps going.
-        For FARO = A To (MyControlArray.contador - 1)
+        For FARO = 0 To (MyControlArray.contador - 1)
 
             If (MyControlArray.contador <= 0) Then
                 Exit For
@@ -182,7 +178,7 @@ Partial Public Class FormJuego
             If (CType(MyControlArray.Item(FARO).AccessibleName, Integer) < 1500) Then
                 ' The lantern box is narrower than the laser box: Left + offset within 36 pixels
                 ' left of Lbruce, and Top from Tbruce - 10 to Tbruce.
-                If (((CType(MyControlArray.Item(FARO).AccessibleName, Integer) <= (Lbruce - MyControlArray.Item(FARO).Left)) And (CType(MyControlArray.Item(FARO).AccessibleName, Integer) >= (Lbruce - 36 - MyControlArray.Item(FARO).Left)) And (MyControlArray.Item(FARO).Top <= Tbruce) And (MyControlArray.Item(FARO).Top >= (Tbruce - 10))) And (MyControlArray.Item(FARO).Visible = VISIBLE)) Then
+                If (((CType(MyControlArray.Item(FARO).AccessibleName, Integer) <= (Lbruce - MyControlArray.Item(FARO).Left)) And (CType(MyControlArray.Item(FARO).AccessibleName, Integer) >= (Lbruce - 36 - MyControlArray.Item(FARO).Left)) And (MyControlArray.Item(FARO).Top <= Tbruce) And (MyControlArray.Item(FARO).Top >= (Tbruce - 10))) And (MyControlArray.Item(FARO).Visible = True)) Then
                     FarolasCogidas = FarolasCogidas + 1
                     Call playsonido(17)
                     MyControlArray.Item(FARO).Visible = False
@@ -194,7 +190,7 @@ Partial Public Class FormJuego
                     ClickIzquierdo = True
                 End If
             Else
-                If (((CInt(CType(MyControlArray.Item(FARO).AccessibleName, Double) - (2000)) <= (Lbruce - MyControlArray.Item(FARO).Left)) And (CInt(CType(MyControlArray.Item(FARO).AccessibleName, Double) - (2000)) >= (Lbruce - 36 - MyControlArray.Item(FARO).Left)) And ((MyControlArray.Item(FARO).Top - 174) <= Tbruce) And ((MyControlArray.Item(FARO).Top - 174) >= (Tbruce - 10))) And (MyControlArray.Item(FARO).Visible = VISIBLE)) Then
+                If (((CInt(CType(MyControlArray.Item(FARO).AccessibleName, Double) - (2000)) <= (Lbruce - MyControlArray.Item(FARO).Left)) And (CInt(CType(MyControlArray.Item(FARO).AccessibleName, Double) - (2000)) >= (Lbruce - 36 - MyControlArray.Item(FARO).Left)) And ((MyControlArray.Item(FARO).Top - 174) <= Tbruce) And ((MyControlArray.Item(FARO).Top - 174) >= (Tbruce - 10))) And (MyControlArray.Item(FARO).Visible = True)) Then
                     FarolasCogidas = FarolasCogidas + 1
                     Call playsonido(17)
                     MyControlArray.Item(FARO).Visible = False

@@ -233,7 +233,6 @@ Partial Public Class FormJuego
     End Sub
 
     Private Sub Posicionamientos()
-        Dim verdadera As Boolean = True
 
         ' In the final stage both enemies are parked at 1000 and marked KO, and Bruce is marked KO
         ' as well.
@@ -278,7 +277,7 @@ Partial Public Class FormJuego
         End If
 
         'aqui posiciona a bruce tras resucitar
-        If BruceResucitado = verdadera Then
+        If BruceResucitado = True Then
             KoBruce = False 'bruce levantado
             GameOver = False 'gameover off
             ' Energy and bar width share units: 232 energy is a 232-pixel bar. The ninja bar is
@@ -302,7 +301,7 @@ Partial Public Class FormJuego
             'pone la imagen de KO al ninja
             NinjaImage = SpriteNinja.Images(14)
             'girando hacia la dcha
-            If NinjaFlip = verdadera Then
+            If NinjaFlip = True Then
                 NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
         End If
@@ -316,7 +315,7 @@ Partial Public Class FormJuego
             'pone la imagen de KO al sumo
             SumoImage = SpriteSumo.Images(13)
             'girando hacia la dcha
-            If SumoFlip = verdadera Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
         End If

@@ -11,7 +11,6 @@ Partial Public Class FormJuego
         'mezcla los distintos objetos de los 32 decorados con brucelee
         'y los asigna como fondo de cada decorado.
 
-        Dim Aplica As Boolean = True
 
         'atribuimos las imagenes fijas a cada decorado
         '-------------------------------------------------
@@ -54,9 +53,8 @@ Partial Public Class FormJuego
         Dim Fondo31 As Image = HostImage31 'objeto 31-decorado31
         Dim Fondo32 As Image = HostImage32 'objeto 32-decorado32
 
-        ' Aplica is always True, so this test is GoActivo = True. The GO object goes onto tile 31
-        ' before any sprite, so sprites are drawn over it.
-        If GoActivo = Aplica Then
+        ' The GO object goes onto tile 31 before any sprite, so sprites are drawn over it.
+        If GoActivo = True Then
 
             Fondo31 = objetoGO(HostImage31, Decorado31)
         End If

@@ -18,8 +18,6 @@ Partial Public Class FormJuego
     ''' the hazard is drawn when lrodillo is between 90 and 180 (exclusive), at x = lrodillo - 120.
     ''' </summary>
     Private Function RodilloOBJ(ByVal TempDecoradoX As System.Drawing.Image, ByVal xN As Int16) As Object
-        ' jump is always True, so tests such as abj = jump just check that the flag is set.
-        Dim jump As Boolean = True
         Dim AltoY As Int16
         Dim TEMP As System.Drawing.Bitmap
         Dim ELRODILLO As Int16
@@ -146,7 +144,7 @@ CTARRES:
                 If (Tbruce - MoveZ) >= (AltoY - 15) And (Tbruce - MoveZ) <= (AltoY + 9) Then
                     ' In FASE 20 Bruce takes no hit while abj is set, so crouching lets this
                     ' hazard pass.
-                    If Not (FASE = 20 And abj = jump) Then
+                    If Not (FASE = 20 And abj = True) Then
                         KoBruce = True
                         If FASE = 20 Then
                             Tbruce = Tbruce - 4
@@ -746,19 +744,18 @@ CTARRES2:
     ''' cleared here only on KO.
     ''' </summary>
     Private Sub BrucePunoPAtada()
-        Dim jump As Boolean = True
         If KoBruce Then
             patada = False
         End If
         If KoBruce Then
             punho = False
         End If
-        If patada = jump Then
+        If patada = True Then
             moveBruce = 0
             movepatada = movepatada + 1
 
             BruceImage = SpriteBruce.Images(5)
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 Lbruce = Lbruce - 5
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             Else
@@ -772,7 +769,7 @@ CTARRES2:
             End If
         End If
         'BRUCE PUNCH
-        If punho = jump Then
+        If punho = True Then
             ' A punch clears all direction flags, which stops walking, crouching and any jump in
             ' progress.
             moveBruce = 0
@@ -783,7 +780,7 @@ CTARRES2:
 
             BruceImage = SpriteBruce.Images(12)
 
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
             damage()
@@ -791,10 +788,9 @@ CTARRES2:
     End Sub
 
     Private Sub damage()
-        Dim jump As Boolean = True
         '----IMPACTO PUNHO
-        If punho = jump Then
-            If bruceFlip = jump Then
+        If punho = True Then
+            If bruceFlip = True Then
                 If Not KOninja Then
                     ' The ninja is hit when it stands 15 to 45 px on Bruce's facing side and
                     ' within 10 px vertically. Facing left, Lninja must be in
@@ -886,8 +882,8 @@ CTARRES2:
 
         End If
         '----IMPACTO PATADA
-        If patada = jump Then
-            If bruceFlip = jump Then
+        If patada = True Then
+            If bruceFlip = True Then
                 If Not KOninja Then
                     If Lbruce - 45 <= Lninja Then
                         If Lbruce - 45 >= Lninja - 30 Then
@@ -976,24 +972,23 @@ CTARRES2:
     ''' Returning on KoBruce freezes both movement and animation.
     ''' </summary>
     Private Sub animaBruce()
-        Dim jump As Boolean = True
-        If KoBruce = jump Then
+        If KoBruce = True Then
             Return
 
         End If
 
 
-        If BruceenAire = jump Then
+        If BruceenAire = True Then
             BruceImage = SpriteBruce.Images(10)
             moveBruce = 0
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
 
         'BRUCE MOVIMIENTO
-        If Not patada And izq = jump Then
+        If Not patada And izq = True Then
             ' Crouching blocks horizontal walking. Walking moves 4 px per call.
             If Not abj Then
                 Lbruce = Lbruce - 4
@@ -1001,7 +996,7 @@ CTARRES2:
 
             End If
         End If
-        If Not patada And der = jump Then
+        If Not patada And der = True Then
             If Not abj Then
                 Lbruce = Lbruce + 4
                 moveBruce = moveBruce + 1
@@ -1009,7 +1004,7 @@ CTARRES2:
             End If
         End If
 
-        If arr = jump Then
+        If arr = True Then
             ' Pressing up cancels a crouch.
             abj = False
 
@@ -1022,7 +1017,7 @@ CTARRES2:
                 Else
 
                     BruceImage = SpriteBruce.Images(9)
-                    If bruceFlip = jump Then
+                    If bruceFlip = True Then
                         BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
                     End If
@@ -1039,7 +1034,7 @@ CTARRES2:
                     Else
 
                         BruceImage = SpriteBruce.Images(10)
-                        If bruceFlip = jump Then
+                        If bruceFlip = True Then
                             BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
                         End If
@@ -1071,13 +1066,13 @@ CTARRES2:
                 arr = False
             End If
         End If
-        If abj = jump Then
+        If abj = True Then
             If Estado.Objetos(FASE, Lbruce, Tbruce) <> "ESCALERA" Then
                 moveBruce = 0
 
                 BruceImage = SpriteBruce.Images(6)
 
-                If bruceFlip = jump Then
+                If bruceFlip = True Then
                     BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
                 End If
@@ -1090,44 +1085,44 @@ CTARRES2:
         ' cycle. On a bar, frames 18, 20, 19 and 20 are used instead.
         If moveBruce = 4 Then
             BruceImage = SpriteBruce.Images(1)
-            If BruceenBarra = jump Then
+            If BruceenBarra = True Then
                 BruceImage = SpriteBruce.Images(18)
 
             End If
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
         If moveBruce = 8 Then
             BruceImage = SpriteBruce.Images(2)
-            If BruceenBarra = jump Then
+            If BruceenBarra = True Then
                 BruceImage = SpriteBruce.Images(20)
 
             End If
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
         If moveBruce = 12 Then
             BruceImage = SpriteBruce.Images(3)
-            If BruceenBarra = jump Then
+            If BruceenBarra = True Then
                 BruceImage = SpriteBruce.Images(19)
 
             End If
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
         If moveBruce = 16 Then
             BruceImage = SpriteBruce.Images(4)
-            If BruceenBarra = jump Then
+            If BruceenBarra = True Then
                 BruceImage = SpriteBruce.Images(20)
 
             End If
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
@@ -1136,7 +1131,7 @@ CTARRES2:
 
         ' The idle pose is only set when no direction is held and Bruce is not on a ladder.
         If Not izq And Not der And Not abj And Not arr And Not Estado.Objetos(FASE, Lbruce, Tbruce) = "ESCALERA" Then
-            If BruceenBarra = jump Then
+            If BruceenBarra = True Then
                 BruceImage = SpriteBruce.Images(18)
 
             End If
@@ -1145,7 +1140,7 @@ CTARRES2:
                 BruceImage = SpriteBruce.Images(0)
             End If
 
-            If bruceFlip = jump Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
@@ -1157,11 +1152,10 @@ CTARRES2:
     End Sub
 
     Private Sub animaNinja()
-        Dim jump As Boolean = True
         '----ANIMA NINJA
         If MoveNinja < 10 Then
             NinjaImage = SpriteNinja.Images(1)
-            If NinjaFlip = jump Then
+            If NinjaFlip = True Then
                 NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
 
@@ -1169,7 +1163,7 @@ CTARRES2:
 
         If MoveNinja > 9 Then
             NinjaImage = SpriteNinja.Images(2)
-            If NinjaFlip = jump Then
+            If NinjaFlip = True Then
                 NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
@@ -1177,10 +1171,10 @@ CTARRES2:
         End If
 
         ' Being airborne overrides the walk frame and restarts the walk counter.
-        If NinjaenAire = jump Then
+        If NinjaenAire = True Then
             NinjaImage = SpriteNinja.Images(5)
             MoveNinja = 0
-            If NinjaFlip = jump Then
+            If NinjaFlip = True Then
                 NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
@@ -1194,7 +1188,6 @@ CTARRES2:
     End Sub
 
     Private Sub animaSumo()
-        Dim jump As Boolean = True
         ' On a ladder MoveSumo is forced to 0. No frame range below matches 0, so SumoImage keeps
         ' its previous frame.
         If Estado.Objetos(FASE, Lsumo, Tsumo) = "ESCALERA" Then
@@ -1204,36 +1197,36 @@ CTARRES2:
         ' restarts at 30.
         If MoveSumo < 10 And MoveSumo > 0 Then
             SumoImage = SpriteSumo.Images(1)
-            If SumoFlip = jump Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
         End If
         If MoveSumo > 9 And MoveSumo < 20 Then
             SumoImage = SpriteSumo.Images(3)
-            If SumoFlip = jump Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
         If MoveSumo > 19 And MoveSumo < 30 Then
             SumoImage = SpriteSumo.Images(2)
-            If SumoFlip = jump Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
         If MoveSumo > 49 And MoveSumo < 40 Then
             SumoImage = SpriteSumo.Images(3)
-            If SumoFlip = jump Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
         End If
 
-        If SumoenAire = jump Then
+        If SumoenAire = True Then
             SumoImage = SpriteSumo.Images(0)
             MoveSumo = 0
-            If SumoFlip = jump Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
 
             End If
@@ -1251,13 +1244,12 @@ CTARRES2:
 #Region "REFRESCO"
     Private Sub Refresco()
 
-        Dim jump As Boolean = True
         'NINJA RESUCITAR
         NinjaResucitar = NinjaResucitar + 1
         ' While the ninja is alive the counter is reset at 50, so it can only reach 250 while
         ' NinjaMuerto is set. A dead ninja therefore comes back 201 to 250 calls after death,
         ' depending on where the counter stood.
-        If NinjaResucitar = 250 And NinjaMuerto = jump Then
+        If NinjaResucitar = 250 And NinjaMuerto = True Then
             IniciarNinja()
         End If
         If NinjaResucitar >= 250 Then
@@ -1278,7 +1270,7 @@ CTARRES2:
         End If
 
         SumoResucitar = SumoResucitar + 1
-        If SumoResucitar = 250 And SumoMuerto = jump Then
+        If SumoResucitar = 250 And SumoMuerto = True Then
             IniciarSumo()
         End If
         If SumoResucitar >= 250 Then

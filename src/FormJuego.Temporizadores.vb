@@ -9,13 +9,9 @@ Partial Public Class FormJuego
 
     ''' <summary>
     ''' Main game tick. Order matters: animate, gravity and wall/floor resolution, screen exits,
-    ''' enemy chase or knockout, then Bruce's attacks. objetoencontrado is always True here, so "=
-    ''' objetoencontrado" just means "is True".
+    ''' enemy chase or knockout, then Bruce's attacks.
     ''' </summary>
     Private Sub TempGAME_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TempGAME.Tick
-        Dim objetoencontrado As Boolean
-        Dim leidobarra As Boolean
-        objetoencontrado = True
         ' A runtime error in any step is skipped and the tick carries on, so a failed lookup
         ' leaves the previous value in place.
         On Error Resume Next
@@ -30,7 +26,7 @@ Partial Public Class FormJuego
         If Estado.Objetos(FASE, Lbruce, Tbruce) = "BARRA" Then
             BruceenBarra = True
         End If
-        If BruceenBarra = objetoencontrado Then
+        If BruceenBarra = True Then
             BruceSalta = 33
         End If
         If Estado.Objetos(FASE, Lbruce, Tbruce) = "PINCHOS" Then
@@ -53,7 +49,7 @@ Partial Public Class FormJuego
             SumoEnergia.Width = (EnergySumo * 3)
             KOsumo = True
             SumoImage = SpriteSumo.Images.Item(5)
-            If SumoFlip = objetoencontrado Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
         End If
@@ -65,7 +61,7 @@ Partial Public Class FormJuego
             moveBruce = 0
             TempPunho = 0
             BruceImage = SpriteBruce.Images.Item(17)
-            If bruceFlip = objetoencontrado Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
 
@@ -82,7 +78,7 @@ Partial Public Class FormJuego
         If Estado.Objetos(FASE, Lsumo, Tsumo) = "ENERGIA" Then
             MoveSumo = -12
             SumoImage = SpriteSumo.Images.Item(12)
-            If SumoFlip = objetoencontrado Then
+            If SumoFlip = True Then
                 SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
 
@@ -97,7 +93,7 @@ Partial Public Class FormJuego
         If Estado.Objetos(FASE, Lninja, Tninja) = "ENERGIA" Then
             MoveNinja = -12
             NinjaImage = SpriteNinja.Images.Item(13)
-            If NinjaFlip = objetoencontrado Then
+            If NinjaFlip = True Then
                 NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
 
@@ -111,11 +107,11 @@ Partial Public Class FormJuego
 
         ' A dead enemy is pushed back to T = -500 on every tick, because the floor resolution
         ' below would otherwise move it back into play.
-        If NinjaMuerto = objetoencontrado Then
+        If NinjaMuerto = True Then
             Tninja = -500
         End If
 
-        If SumoMuerto = objetoencontrado Then
+        If SumoMuerto = True Then
             Tsumo = -500
         End If
 
@@ -173,20 +169,20 @@ Partial Public Class FormJuego
         End If
 
         ' While the final boss is dead, every tick forces screen 21.
-        If BichoFinalMuerto = objetoencontrado Then
+        If BichoFinalMuerto = True Then
             FASE = 21
             NuevaPantalla(21)
         End If
         Randomize()
         If L2 <> Lninja Then
             NinjaImage = SpriteNinja.Images.Item(1)
-            If NinjaFlip = objetoencontrado Then
+            If NinjaFlip = True Then
                 NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
         End If
         If L1 <> Lbruce Then
             BruceImage = SpriteBruce.Images.Item(0)
-            If bruceFlip = objetoencontrado Then
+            If bruceFlip = True Then
                 BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
             End If
         End If
@@ -217,7 +213,7 @@ Partial Public Class FormJuego
             If Tbruce >= Tninja Then
                 If Lninja < Lbruce - 40 Then
                     Lninja = Lninja + 2
-                    If NinjaenAire = objetoencontrado Then Lninja = Lninja - 2
+                    If NinjaenAire = True Then Lninja = Lninja - 2
                     MoveNinja = MoveNinja + 1
                     NinjaFlip = False
                 End If
@@ -232,7 +228,7 @@ Partial Public Class FormJuego
             If Tbruce >= Tninja Then
                 If Lninja > Lbruce + 40 Then
                     Lninja = Lninja - 2
-                    If NinjaenAire = objetoencontrado Then Lninja = Lninja + 2
+                    If NinjaenAire = True Then Lninja = Lninja + 2
                     MoveNinja = MoveNinja + 1
                     NinjaFlip = True
                 End If
@@ -260,7 +256,7 @@ Partial Public Class FormJuego
                 End If
             End If
 
-            If NinjaFlip = objetoencontrado Then
+            If NinjaFlip = True Then
                 Lninja = Lninja + 4
                 lninjaTEMP = lninjaTEMP + 2
                 NinjaImage = SpriteNinja.Images.Item(6)
@@ -369,7 +365,7 @@ Partial Public Class FormJuego
             ' Sumo knockback works like the ninja's, with 3 px steps and no extra lift after 60.
             ' It ends when lsumoTEMP reaches 200, which takes 100 ticks.
             Tsumo = Tsumo - 3
-            If SumoFlip = objetoencontrado And SumoGolpe = False Then
+            If SumoFlip = True And SumoGolpe = False Then
 
                 Lsumo = Lsumo + 3
                 lsumoTEMP = lsumoTEMP + 2
@@ -562,14 +558,13 @@ Partial Public Class FormJuego
 
     End Sub
     Private Sub TOBJETOS_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TOBJETOS.Tick
-        Dim objetoencontrado As Boolean = True
 
         PrivateObjetosArray()
         ' Once the game over sequence is active, lantern flicker, score and music stop, and only
         ' the countdown to the menu runs.
         If GameOverActivo = False Then
 
-            If GameOver = objetoencontrado Then
+            If GameOver = True Then
                 ObjetoGAMEOVER()
             End If
 
@@ -591,9 +586,9 @@ Partial Public Class FormJuego
                 ' From screen 10 on, the flicker uses frames 4 to 7 instead of 0 to 3.
                 If FASE >= 10 Then Farolillodesco = 4
                 ' Only visible lanterns flicker.
-                If MyControlArray(Farolillo1).Visible = objetoencontrado Then MyControlArray(Farolillo1).Image = farolillos.Images.Item(CInt(Rnd() * 3 + Farolillodesco))
-                If MyControlArray(Farolillo2).Visible = objetoencontrado Then MyControlArray(Farolillo2).Image = farolillos.Images.Item(CInt(Rnd() * 3 + Farolillodesco))
-                If MyControlArray(Farolillo3).Visible = objetoencontrado Then MyControlArray(Farolillo3).Image = farolillos.Images.Item(CInt(Rnd() * 3 + Farolillodesco))
+                If MyControlArray(Farolillo1).Visible = True Then MyControlArray(Farolillo1).Image = farolillos.Images.Item(CInt(Rnd() * 3 + Farolillodesco))
+                If MyControlArray(Farolillo2).Visible = True Then MyControlArray(Farolillo2).Image = farolillos.Images.Item(CInt(Rnd() * 3 + Farolillodesco))
+                If MyControlArray(Farolillo3).Visible = True Then MyControlArray(Farolillo3).Image = farolillos.Images.Item(CInt(Rnd() * 3 + Farolillodesco))
             End If
 
             puntos(GrabaPuntos)
@@ -606,7 +601,7 @@ Partial Public Class FormJuego
         End If
 
         ' 100 ticks after game over becomes active, the menu is loaded.
-        If GameOverActivo = objetoencontrado Then
+        If GameOverActivo = True Then
             Ctatemp = Ctatemp + 1
             If Ctatemp >= 100 Then
                 GameOver = False
