@@ -215,7 +215,7 @@ Partial Public Class FormJuego
 	End Sub
 	
 	
-	Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub FormJuego_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		
 		' The game opens on the menu, with the debug position labels hidden.
 		CargarMenu()
@@ -477,7 +477,7 @@ Partial Public Class FormJuego
 	
 	
 	
-	Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+	Private Sub FormJuego_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 		If e.KeyCode = System.Windows.Forms.Keys.Tab Then
 			CargarMenu()
 		End If
@@ -580,7 +580,7 @@ Partial Public Class FormJuego
 	
 	
 	
-	Private Sub Form1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+	Private Sub FormJuego_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 		If e.KeyCode = System.Windows.Forms.Keys.Escape Then
 			Me.Close()
 		End If

@@ -176,9 +176,9 @@ Partial Public Class FormJuego
     ''' must stay numeric; 0 means idle.
     ''' </summary>
     Private Sub DanoFuego()
-        Dim i As Short, aaS As Boolean
+        Dim i As Short, Alcanzado As Boolean
         If MyControlArrayObjetos.contador() <= 0 Then Exit Sub
-        aaS = False
+        Alcanzado = False
         For i = 0 To MyControlArrayObjetos.contador - 1
             If MyControlArrayObjetos(i).AccessibleDescription = 2 Then 'Lanzafuegos
                 'Comprobar Animacion Fuego.
@@ -215,7 +215,7 @@ Partial Public Class FormJuego
                                 Lado1 = CShort(Rnd(2))
                                 If Lado1 = 1 Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
                                 patada = False
-                                aaS = True
+                                Alcanzado = True
                             End If
                         End If
                     End If
@@ -233,7 +233,7 @@ Partial Public Class FormJuego
                                 Lado1 = CShort(Rnd(2))
                                 If Lado1 = 1 Then BruceImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
                                 patada = False
-                                aaS = True
+                                Alcanzado = True
                             End If
                         End If
                     End If
@@ -253,7 +253,7 @@ Partial Public Class FormJuego
                                 Lado1 = CShort(Rnd(2))
                                 If Lado1 = 1 Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
                                 patada = False
-                                aaS = True
+                                Alcanzado = True
                             End If
                         End If
                     End If
@@ -270,14 +270,14 @@ Partial Public Class FormJuego
                                 Lado1 = CShort(Rnd(2))
                                 If Lado1 = 1 Then NinjaImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
                                 patada = False
-                                aaS = True
+                                Alcanzado = True
                             End If
                         End If
                     End If
                 End If
                 ' Once anyone is hit, the remaining throwers are not reached this call, so their
                 ' counters do not advance.
-                If aaS = True Then Exit For
+                If Alcanzado = True Then Exit For
             End If
 
             ' The sumo check lies after that early exit and repeats the thrower test itself, so a
@@ -295,7 +295,7 @@ Partial Public Class FormJuego
                             Lado1 = CShort(Rnd(2))
                             If Lado1 = 1 Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
                             patada = False
-                            aaS = True
+                            Alcanzado = True
                         End If
                     End If
                 End If
@@ -312,7 +312,7 @@ Partial Public Class FormJuego
                             Lado1 = CShort(Rnd(2))
                             If Lado1 = 1 Then SumoImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
                             patada = False
-                            aaS = True
+                            Alcanzado = True
                         End If
                     End If
                 End If

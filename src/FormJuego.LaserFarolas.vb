@@ -5,7 +5,7 @@ Partial Public Class FormJuego
     ' MUERTE A LOS ENEMIGOS POR GOLPE LASER
     ' --------------------------------------------
     Private Sub DanoLaser()
-        Dim ClickIzquierdo As Boolean
+        Dim Alcanzado As Boolean
         Dim DanoFauces As Short
         Dim DanoFauces2 As Short
         Dim DanoFauces3 As Short
@@ -18,7 +18,7 @@ Partial Public Class FormJuego
             Exit Sub
         End If
 
-        ClickIzquierdo = False
+        Alcanzado = False
 
         For CFauces = 0 To (MyControlArrayObjetos.contador - 1)
 
@@ -46,12 +46,11 @@ Partial Public Class FormJuego
                     ' A laser hit cancels any kick in progress.
                     patada = False
                     Call playsonido(16)
-                    ' 0.5! * 20 is 10, so below 10 energy the hero switches to image 13 instead of
-                    ' 21.
-                    If (EnergyBruce < (0.5! * 20)) Then
+                    ' Below 10 energy the hero switches to image 13 instead of 21.
+                    If (EnergyBruce < 10) Then
                         BruceImage = SpriteBruce.Images(13)
                     End If
-                    ClickIzquierdo = True
+                    Alcanzado = True
                 End If
             Else
                 ' Offsets from 1500 up carry 2000 to mark the lower row: AccessibleName 2030 gives
@@ -65,10 +64,10 @@ Partial Public Class FormJuego
                     End If
                     patada = False
                     Call playsonido(16)
-                    If (EnergyBruce < (0.5! * 20)) Then
+                    If (EnergyBruce < 10) Then
                         BruceImage = SpriteBruce.Images(13)
                     End If
-                    ClickIzquierdo = True
+                    Alcanzado = True
                 End If
             End If
 
@@ -78,7 +77,7 @@ Partial Public Class FormJuego
 
                 If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lsumo - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lsumo - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tsumo + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tsumo - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
                     ' Energy is forced to -10, so the check below is always met and image 1 stays.
-                    EnergySumo = -(0.5! * 20)
+                    EnergySumo = -10
                     KOsumo = True
                     SumoImage = SpriteSumo.Images(1)
                     DanoFauces3 = CType(Rnd(2), Short)
@@ -87,14 +86,14 @@ Partial Public Class FormJuego
                     End If
                     patada = False
                     Call playsonido(16)
-                    If (EnergySumo < (0.5! * 20)) Then
+                    If (EnergySumo < 10) Then
                         SumoImage = SpriteSumo.Images(1)
                     End If
-                    ClickIzquierdo = True
+                    Alcanzado = True
                 End If
             Else
                 If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lsumo - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lsumo - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tsumo + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tsumo - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
-                    EnergySumo = -(0.5! * 20)
+                    EnergySumo = -10
                     KOsumo = True
                     SumoImage = SpriteSumo.Images(1)
                     DanoFauces4 = CType(Rnd(2), Short)
@@ -103,10 +102,10 @@ Partial Public Class FormJuego
                     End If
                     patada = False
                     Call playsonido(16)
-                    If (EnergySumo < (0.5! * 20)) Then
+                    If (EnergySumo < 10) Then
                         SumoImage = SpriteSumo.Images(1)
                     End If
-                    ClickIzquierdo = True
+                    Alcanzado = True
                 End If
             End If
 
@@ -114,7 +113,7 @@ Partial Public Class FormJuego
             If (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) < 1500) Then
 
                 If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) <= (Lninja - MyControlArrayObjetos.Item(CFauces).Left)) And (CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Integer) >= (Lninja - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And (MyControlArrayObjetos.Item(CFauces).Top <= (Tninja + 40)) And (MyControlArrayObjetos.Item(CFauces).Top >= (Tninja - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
-                    EnergyNinja = -(0.5! * 20)
+                    EnergyNinja = -10
                     KOninja = True
                     NinjaImage = SpriteNinja.Images(1)
                     DanoFauces5 = CType(Rnd(2), Short)
@@ -123,14 +122,14 @@ Partial Public Class FormJuego
                     End If
                     patada = False
                     Call playsonido(16)
-                    If (EnergyNinja < (0.5! * 20)) Then
+                    If (EnergyNinja < 10) Then
                         NinjaImage = SpriteNinja.Images(1)
                     End If
-                    ClickIzquierdo = True
+                    Alcanzado = True
                 End If
             Else
                 If (((CType(MyControlArrayObjetos.Item(CFauces).AccessibleDescription, Integer) = 1) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) <= (Lninja - MyControlArrayObjetos.Item(CFauces).Left)) And (CInt(CType(MyControlArrayObjetos.Item(CFauces).AccessibleName, Double) - (2000)) >= (Lninja - 56 - MyControlArrayObjetos.Item(CFauces).Left)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) <= (Tninja + 40)) And ((MyControlArrayObjetos.Item(CFauces).Top - 174) >= (Tninja - 15))) And (MyControlArrayObjetos.Item(CFauces).Visible = True)) Then
-                    EnergyNinja = -(0.5! * 20)
+                    EnergyNinja = -10
                     KOninja = True
                     NinjaImage = SpriteNinja.Images(1)
                     DanoFauces6 = CType(Rnd(2), Short)
@@ -139,15 +138,15 @@ Partial Public Class FormJuego
                     End If
                     patada = False
                     Call playsonido(16)
-                    If (EnergyNinja < (0.5! * 20)) Then
+                    If (EnergyNinja < 10) Then
                         NinjaImage = SpriteNinja.Images(1)
                     End If
-                    ClickIzquierdo = True
+                    Alcanzado = True
                 End If
             End If
             ' One laser hit ends the scan, so a single call handles at most one laser, though that
             ' laser can hit all three fighters.
-            If (ClickIzquierdo = True) Then Exit For
+            If (Alcanzado = True) Then Exit For
         Next
     End Sub
 
@@ -157,13 +156,13 @@ Partial Public Class FormJuego
     ' --------------------------------------------------
     Private Sub CogeFarolas()
 
-        Dim ClickIzquierdo As Boolean
+        Dim Cogida As Boolean
         Dim FARO As Short
 
         If (MyControlArray.contador <= 0) Then
             Exit Sub
         End If
-        ClickIzquierdo = False
+        Cogida = False
 
         ' The upper bound is read once, before the loop starts, so the list must not shrink while
         ' the loop keeps going.
@@ -187,7 +186,7 @@ Partial Public Class FormJuego
                     MyControlArray.RemoveAt(FARO)
                     ' Each lantern is worth 100 points and counts toward FarolasCogidas.
                     GrabaPuntos = GrabaPuntos + 100
-                    ClickIzquierdo = True
+                    Cogida = True
                 End If
             Else
                 If (((CInt(CType(MyControlArray.Item(FARO).AccessibleName, Double) - (2000)) <= (Lbruce - MyControlArray.Item(FARO).Left)) And (CInt(CType(MyControlArray.Item(FARO).AccessibleName, Double) - (2000)) >= (Lbruce - 36 - MyControlArray.Item(FARO).Left)) And ((MyControlArray.Item(FARO).Top - 174) <= Tbruce) And ((MyControlArray.Item(FARO).Top - 174) >= (Tbruce - 10))) And (MyControlArray.Item(FARO).Visible = True)) Then
@@ -196,11 +195,11 @@ Partial Public Class FormJuego
                     MyControlArray.Item(FARO).Visible = False
                     MyControlArray.RemoveAt(FARO)
                     GrabaPuntos = GrabaPuntos + 100
-                    ClickIzquierdo = True
+                    Cogida = True
                 End If
             End If
 
-            If (ClickIzquierdo = True) Then Exit For
+            If (Cogida = True) Then Exit For
         Next
 
 

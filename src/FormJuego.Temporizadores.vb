@@ -437,7 +437,7 @@ Partial Public Class FormJuego
     ''' Animates the moving screen objects: birds on screens 1 and 3, and laser bridges on screens 4
     ''' to 8. TimeObjArray is the frame counter for both.
     ''' </summary>
-    Private Sub PrivateObjetosArray()
+    Private Sub animaObjetos()
         Dim DiboPajaro As Bitmap
 
         If MyControlArrayObjetos.Count <= 0 Then Exit Sub
@@ -559,7 +559,7 @@ Partial Public Class FormJuego
     End Sub
     Private Sub TOBJETOS_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TOBJETOS.Tick
 
-        PrivateObjetosArray()
+        animaObjetos()
         ' Once the game over sequence is active, lantern flicker, score and music stop, and only
         ' the countdown to the menu runs.
         If GameOverActivo = False Then

@@ -10,14 +10,14 @@ Imports System
 Public Class ObjetosMovi
     Inherits CollectionBase
 
-    Private ReadOnly HostForm2 As Form
+    Private ReadOnly HostForm As Form
 
     ''' <summary>
     ''' Same placement as the lamp list, but the size depends on IdObjeto, which is kept as text
     ''' in AccessibleDescription.
     ''' </summary>
     Function AddObjeto(ByVal x As Short, ByVal y As Short, ByVal Decorado As Panel, ByVal MEform As Form, ByVal visible As Boolean, ByVal ndecorado As Short, ByVal IdObjeto As Short) As PictureBox
-        Dim farolilla As PictureBox
+        Dim objeto As PictureBox
         Dim posX As Short
         ' Same offsets as the lamp list: 40 * ndecorado - 80 for 0 to 16, 40 * (ndecorado -
         ' 18) for 17 to 32, and 0 otherwise.
@@ -56,15 +56,15 @@ Public Class ObjetosMovi
         If ndecorado = 31 Then posX = 520
         If ndecorado = 32 Then posX = 560
 
-        farolilla = New PictureBox
+        objeto = New PictureBox
 
         ' The picture is listed before it is named, so the name is its 1-based position.
-        List.Add(farolilla)
+        List.Add(objeto)
 
-        HostForm2.Controls.Add(farolilla)
-        farolilla.Size = New System.Drawing.Size(24, 24)
+        HostForm.Controls.Add(objeto)
+        objeto.Size = New System.Drawing.Size(24, 24)
 
-        farolilla.Name = CType(Count, String)
+        objeto.Name = CType(Count, String)
 
         Dim posz As Short = 0
         ' ndecorado 25 stores 280 + 2000 = 2280 in AccessibleName.
@@ -72,41 +72,41 @@ Public Class ObjetosMovi
             posz = 2000
         End If
 
-        farolilla.Top = CInt(y)
-        farolilla.Left = CInt(x)
+        objeto.Top = CInt(y)
+        objeto.Left = CInt(x)
         ' These sizes replace the 24 by 24 set above. Id 2 is 25 wide by 82 tall, id 4 is 20
         ' by 40, and every other id is 40 wide by 20 tall.
         If CShort(IdObjeto) = 2 Then
-            farolilla.Height = 82
-            farolilla.Width = 25
+            objeto.Height = 82
+            objeto.Width = 25
 
 
         ElseIf CShort(IdObjeto) = 4 Then
-            farolilla.Height = 40
-            farolilla.Width = 20
+            objeto.Height = 40
+            objeto.Width = 20
         Else
-            farolilla.Height = 20
-            farolilla.Width = 40
+            objeto.Height = 20
+            objeto.Width = 40
         End If
 
-        farolilla.AccessibleName = CType(CShort(posX + posz), String)
+        objeto.AccessibleName = CType(CShort(posX + posz), String)
         'posX
-        farolilla.AccessibleDescription = CType(IdObjeto, String)
+        objeto.AccessibleDescription = CType(IdObjeto, String)
         'idobjeto
-        farolilla.TabStop = False
-        farolilla.Cursor = Cursors.No
-        farolilla.BackColor = System.Drawing.Color.Transparent
-        farolilla.Visible = visible
+        objeto.TabStop = False
+        objeto.Cursor = Cursors.No
+        objeto.BackColor = System.Drawing.Color.Transparent
+        objeto.Visible = visible
 
-        farolilla.BorderStyle = System.Windows.Forms.BorderStyle.None
+        objeto.BorderStyle = System.Windows.Forms.BorderStyle.None
         ' The panel is the last container added to, so it ends up as the parent.
-        Decorado.Controls.AddRange(New System.Windows.Forms.Control() {farolilla})
+        Decorado.Controls.AddRange(New System.Windows.Forms.Control() {objeto})
 
-        Return farolilla
+        Return objeto
     End Function
 
     Sub New(ByVal host As Form)
-        HostForm2 = host
+        HostForm = host
     End Sub
 
 
