@@ -72,12 +72,12 @@ Public Class AddFarolas
         If ndecorado >= 17 Then
             posz = 2000
         End If
-        farolilla.Top = CInt(y)
-        farolilla.Left = CInt(x)
+        farolilla.Top = y
+        farolilla.Left = x
         farolilla.Height = 24
         farolilla.Width = 24
 
-        farolilla.AccessibleName = CType(CShort(posX + posz), String)
+        farolilla.AccessibleName = CType(posX + posz, String)
         'posZ
         farolilla.AccessibleDescription = CType(fase, String)
 
@@ -104,9 +104,7 @@ Public Class AddFarolas
     ''' Returns Count as a boxed Short. CShort throws OverflowException past 32767 items.
     ''' </summary>
     Function contador() As Object
-        Dim Valor As Short
-        Valor = CShort(Count)
-        Return CType(Valor, Object)
+        Return CShort(Count)
     End Function
 
     ' Remove a farola from collection

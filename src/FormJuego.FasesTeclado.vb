@@ -183,8 +183,6 @@ Partial Public Class FormJuego
 		Dim i As Short
 		Dim Depo As String
 		Dim imxx As System.Drawing.Image
-		Dim Esquema As Short
-		Esquema = 33 'MODIFICACION MANUAL DE MAPA pagina cargada
 		
 		
 		' On stage 18 panels 17 to 19 use ini01 and the rest use ini02. On stages 19 and 20 all of

@@ -1,8 +1,3 @@
-Imports System.Data.OleDb
-Imports System.Drawing.Graphics
-Imports System.Drawing.Imaging
-
-
 Partial Public Class FormJuego
     Inherits System.Windows.Forms.Form
 
@@ -37,7 +32,7 @@ Partial Public Class FormJuego
 
                 '0
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado25, Me, True, 25, 0)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 '-----------------------------------------------------------------------------
                 '--Fase 1
             Case 1
@@ -49,7 +44,7 @@ Partial Public Class FormJuego
 
                 '0
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado25, Me, True, 25, 0)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 '-----------------------------------------------------------------------------
                 '--Fase 3
             Case 3
@@ -64,10 +59,10 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(10, 25, Decorado31, Me, True, 31, 0)
                 Call MyControlArrayObjetos.AddObjeto(0, 15, Decorado30, Me, True, 30, 0)
                 Call MyControlArrayObjetos.AddObjeto(0, 10, Decorado28, Me, True, 28, 0)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 ' Setting the local to Nothing only drops this method's reference. The controls
                 ' that received the Bitmap keep showing it. Cases 18 to 20 skip this step with the
                 ' same result, because the local goes out of scope at End Sub.
@@ -86,30 +81,30 @@ Partial Public Class FormJuego
                 ' step when moving an object to another tile. The first argument may be negative,
                 ' as with -27, -3 and -34 below.
                 Call MyControlArrayObjetos.AddObjeto(17, 106, Decorado17, Me, True, 17, 1)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 '1
                 Call MyControlArrayObjetos.AddObjeto(-27, 106, Decorado18, Me, True, 18, 1)
                 ' Items 0 to 6 receive the very same Bitmap instance, not copies of it. Any later
                 ' change to bmObjeto shows on all seven at once.
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 '2
                 Call MyControlArrayObjetos.AddObjeto(27, 38, Decorado11, Me, True, 11, 1)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 '3
                 Call MyControlArrayObjetos.AddObjeto(-3, 38, Decorado12, Me, True, 12, 1)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 '4
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado11, Me, True, 11, 1)
                 ' Decorado11 and Decorado12 each get a second object here, with 65 instead of 38
                 ' as the second argument. So one tile can carry more than one object, and the
                 ' index, not the tile, tells them apart.
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 '5
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado12, Me, True, 12, 1)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 '6
                 Call MyControlArrayObjetos.AddObjeto(-34, 65, Decorado13, Me, True, 13, 1)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 5
@@ -122,22 +117,22 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(-20, 120, Decorado28, Me, True, 28, 1)
                 ' Lasers come in pairs that share the second argument: items 0 and 1 at 120, items
                 ' 2 and 3 at 27, and items 4 and 5 at 138.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 '1
                 Call MyControlArrayObjetos.AddObjeto(29, 120, Decorado27, Me, True, 27, 1)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 '2
                 Call MyControlArrayObjetos.AddObjeto(16, 27, Decorado5, Me, True, 5, 1)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 '3
                 Call MyControlArrayObjetos.AddObjeto(-6, 27, Decorado6, Me, True, 6, 1)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 '4
                 Call MyControlArrayObjetos.AddObjeto(-5, 138, Decorado2, Me, True, 2, 1)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 '5
                 Call MyControlArrayObjetos.AddObjeto(18, 138, Decorado1, Me, True, 1, 1)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 6
@@ -148,12 +143,12 @@ Partial Public Class FormJuego
                 bmObjeto = New Bitmap(System.Drawing.Image.FromFile(pathBitmap))
                 bmObjeto.MakeTransparent(Color.Magenta)
                 Call MyControlArrayObjetos.AddObjeto(32, 88, Decorado30, Me, True, 30, 1)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 88, Decorado31, Me, True, 31, 1)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 '2
                 Call MyControlArrayObjetos.AddObjeto(-25, 88, Decorado32, Me, True, 32, 1)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 bmObjeto = Nothing
                 '---
                 Dim pathBitmap2 As String
@@ -166,12 +161,12 @@ Partial Public Class FormJuego
                 bmObjeto2.MakeTransparent(Color.Magenta)
                 ' The fire object is the fourth call in this phase, so it is Item(3), not Item(0).
                 Call MyControlArrayObjetos.AddObjeto(0, 7, Decorado21, Me, True, 21, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto2
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto2
                 ' Name is a String, so the 0 is stored as the text "0". This relies on implicit
                 ' conversion, which Option Strict On rejects. In every phase here, Name is set
                 ' only on objects added with 2 as the last argument. Lasers, birds and the bridge
                 ' are not renamed. A fire object added later should get the same line.
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
                 '-----------------------------------------------------------------------------
                 '--Fase 7
             Case 7
@@ -183,23 +178,23 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(25, 88, Decorado19, Me, True, 19, 1)
                 ' The seven lasers form two rows: Decorado19 to Decorado22 at 88, and Decorado28
                 ' to Decorado30 at 90. Only the outer ends have a nonzero first argument.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 '1
                 Call MyControlArrayObjetos.AddObjeto(0, 88, Decorado20, Me, True, 20, 1)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 '2
                 Call MyControlArrayObjetos.AddObjeto(0, 88, Decorado21, Me, True, 21, 1)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 '3
                 Call MyControlArrayObjetos.AddObjeto(-24, 88, Decorado22, Me, True, 22, 1)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 90, Decorado28, Me, True, 28, 1)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 90, Decorado29, Me, True, 29, 1)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(-14, 90, Decorado30, Me, True, 30, 1)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 8
@@ -212,13 +207,13 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(28, 115, Decorado23, Me, True, 23, 1)
                 ' Three lasers on Decorado23 to Decorado25 share 115 as the second argument. Only
                 ' the first and last have a nonzero first argument.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 '1
                 Call MyControlArrayObjetos.AddObjeto(0, 115, Decorado24, Me, True, 24, 1)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 '2
                 Call MyControlArrayObjetos.AddObjeto(-7, 115, Decorado25, Me, True, 25, 1)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 9
@@ -229,9 +224,9 @@ Partial Public Class FormJuego
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado14, Me, True, 14, 2)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 ' This phase has a single fire object, so only Item(0) exists and is renamed.
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
+                MyControlArrayObjetos.Item(0).Name = 0
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 10
@@ -245,21 +240,21 @@ Partial Public Class FormJuego
                 ' The bridge is built from eight consecutive tiles, Decorado20 to Decorado27, all
                 ' with (0, 150). Item(k) therefore sits on Decorado(20 + k); for example, Item(5)
                 ' is on Decorado25. The bridge objects keep their Name unchanged.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado21, Me, True, 21, 10)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado22, Me, True, 22, 10)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado23, Me, True, 23, 10)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado24, Me, True, 24, 10)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado25, Me, True, 25, 10)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado26, Me, True, 26, 10)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 150, Decorado27, Me, True, 27, 10)
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
                 bmObjeto = Nothing
 
                 '-----------------------------------------------------------------------------
@@ -273,39 +268,39 @@ Partial Public Class FormJuego
                 ' The nine fires are added in the order of tiles 3, 8, 13, 5, 12, 19, 22, 23 and
                 ' 30, not sorted by tile. For example, Item(3) is on Decorado5. Two of them take
                 ' -10 as the second argument, which is passed as it stands.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 85, Decorado8, Me, True, 8, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 85, Decorado13, Me, True, 13, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 '***************************************
                 Call MyControlArrayObjetos.AddObjeto(0, -10, Decorado5, Me, True, 5, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, -10, Decorado12, Me, True, 12, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado19, Me, True, 19, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado22, Me, True, 22, 2)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado23, Me, True, 23, 2)
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado30, Me, True, 30, 2)
-                CType(MyControlArrayObjetos.Item(8), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(8).BackgroundImage = bmObjeto
                 ' The Name lines can follow all nine AddObjeto calls because the indexes are fixed
                 ' by call order. They must cover every index from 0 to 8, or that fire keeps a
                 ' different Name.
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(6), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(7), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(8), Control).Name = 0
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
+                MyControlArrayObjetos.Item(6).Name = 0
+                MyControlArrayObjetos.Item(7).Name = 0
+                MyControlArrayObjetos.Item(8).Name = 0
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 12
@@ -315,35 +310,35 @@ Partial Public Class FormJuego
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
                 Call MyControlArrayObjetos.AddObjeto(0, 73, Decorado7, Me, True, 7, 2)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 73, Decorado12, Me, True, 12, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado21, Me, True, 21, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado22, Me, True, 22, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado23, Me, True, 23, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado24, Me, True, 24, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado25, Me, True, 25, 2)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 20, Decorado26, Me, True, 26, 2)
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 17, Decorado29, Me, True, 29, 2)
                 ' This last fire uses 17 as the second argument, while the six before it use 20.
                 ' Nine objects means Name lines from 0 to 8.
-                CType(MyControlArrayObjetos.Item(8), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(6), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(7), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(8), Control).Name = 0
+                MyControlArrayObjetos.Item(8).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
+                MyControlArrayObjetos.Item(6).Name = 0
+                MyControlArrayObjetos.Item(7).Name = 0
+                MyControlArrayObjetos.Item(8).Name = 0
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 13
@@ -355,25 +350,25 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(0, -12, Decorado8, Me, True, 8, 2)
                 ' Decorado8 and Decorado11 each carry two fires, one at -12 and one at 84. So
                 ' Item(0) and Item(2) share a tile, as do Item(1) and Item(3).
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, -12, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado8, Me, True, 8, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado21, Me, True, 21, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 65, Decorado28, Me, True, 28, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 14
@@ -385,33 +380,33 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(0, -12, Decorado7, Me, True, 7, 2)
                 ' Decorado7 holds Item(0) and Item(3), and Decorado11 holds Item(1) and Item(7).
                 ' The upper row uses -12 and the lower row 84.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, -12, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
 
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado6, Me, True, 6, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado7, Me, True, 7, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado8, Me, True, 8, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado9, Me, True, 9, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado10, Me, True, 10, 2)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 84, Decorado12, Me, True, 12, 2)
-                CType(MyControlArrayObjetos.Item(8), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(6), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(7), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(8), Control).Name = 0
+                MyControlArrayObjetos.Item(8).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
+                MyControlArrayObjetos.Item(6).Name = 0
+                MyControlArrayObjetos.Item(7).Name = 0
+                MyControlArrayObjetos.Item(8).Name = 0
                 bmObjeto = Nothing
                 '-----------------------------------------------------------------------------
                 '--Fase 18
@@ -424,53 +419,53 @@ Partial Public Class FormJuego
                 ' There are sixteen fires on Decorado1 to Decorado16, all at 95, so Item(k) is on
                 ' Decorado(k + 1); for example, Item(15) is on Decorado16. The Name lines below
                 ' must run from 0 to 15.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado2, Me, True, 2, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado3, Me, True, 3, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado4, Me, True, 4, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado5, Me, True, 5, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado6, Me, True, 6, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado7, Me, True, 7, 2)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado8, Me, True, 8, 2)
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado9, Me, True, 9, 2)
-                CType(MyControlArrayObjetos.Item(8), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(8).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado10, Me, True, 10, 2)
-                CType(MyControlArrayObjetos.Item(9), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(9).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(10), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(10).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado12, Me, True, 12, 2)
-                CType(MyControlArrayObjetos.Item(11), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(11).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado13, Me, True, 13, 2)
-                CType(MyControlArrayObjetos.Item(12), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(12).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado14, Me, True, 14, 2)
-                CType(MyControlArrayObjetos.Item(13), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(13).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado15, Me, True, 15, 2)
-                CType(MyControlArrayObjetos.Item(14), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(14).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado16, Me, True, 16, 2)
-                CType(MyControlArrayObjetos.Item(15), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(6), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(7), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(8), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(9), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(10), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(11), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(12), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(13), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(14), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(15), Control).Name = 0
+                MyControlArrayObjetos.Item(15).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
+                MyControlArrayObjetos.Item(6).Name = 0
+                MyControlArrayObjetos.Item(7).Name = 0
+                MyControlArrayObjetos.Item(8).Name = 0
+                MyControlArrayObjetos.Item(9).Name = 0
+                MyControlArrayObjetos.Item(10).Name = 0
+                MyControlArrayObjetos.Item(11).Name = 0
+                MyControlArrayObjetos.Item(12).Name = 0
+                MyControlArrayObjetos.Item(13).Name = 0
+                MyControlArrayObjetos.Item(14).Name = 0
+                MyControlArrayObjetos.Item(15).Name = 0
                 ''-----------------------------------------------------------------------------
                 ''--Fase 19
             Case 19
@@ -479,53 +474,53 @@ Partial Public Class FormJuego
                 bmObjeto.MakeTransparent(Color.Magenta)
                 '0
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado1, Me, True, 1, 2)
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado2, Me, True, 2, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado3, Me, True, 3, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado4, Me, True, 4, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado5, Me, True, 5, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado6, Me, True, 6, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado7, Me, True, 7, 2)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado9, Me, True, 9, 2)
                 ' Decorado8 is left out, so from here on Item(k) is on Decorado(k + 2): Item(7) is
                 ' on Decorado9 and Item(14) is on Decorado16. That gives fifteen objects, so the
                 ' Name lines run from 0 to 14.
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado10, Me, True, 10, 2)
-                CType(MyControlArrayObjetos.Item(8), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(8).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(9), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(9).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado12, Me, True, 12, 2)
-                CType(MyControlArrayObjetos.Item(10), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(10).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado13, Me, True, 13, 2)
-                CType(MyControlArrayObjetos.Item(11), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(11).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado14, Me, True, 14, 2)
-                CType(MyControlArrayObjetos.Item(12), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(12).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado15, Me, True, 15, 2)
-                CType(MyControlArrayObjetos.Item(13), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(13).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado16, Me, True, 16, 2)
-                CType(MyControlArrayObjetos.Item(14), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(6), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(7), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(8), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(9), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(10), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(11), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(12), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(13), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(14), Control).Name = 0
+                MyControlArrayObjetos.Item(14).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
+                MyControlArrayObjetos.Item(6).Name = 0
+                MyControlArrayObjetos.Item(7).Name = 0
+                MyControlArrayObjetos.Item(8).Name = 0
+                MyControlArrayObjetos.Item(9).Name = 0
+                MyControlArrayObjetos.Item(10).Name = 0
+                MyControlArrayObjetos.Item(11).Name = 0
+                MyControlArrayObjetos.Item(12).Name = 0
+                MyControlArrayObjetos.Item(13).Name = 0
+                MyControlArrayObjetos.Item(14).Name = 0
                 ''-----------------------------------------------------------------------------
                 ''--Fase 20
             Case 20
@@ -536,29 +531,29 @@ Partial Public Class FormJuego
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado2, Me, True, 2, 2)
                 ' There are eight fires on tiles 2, 3, 5, 7, 9, 11, 13 and 16. Index and tile
                 ' number follow no single formula here; for example, Item(7) is on Decorado16.
-                CType(MyControlArrayObjetos.Item(0), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado3, Me, True, 3, 2)
-                CType(MyControlArrayObjetos.Item(1), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(1).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado5, Me, True, 5, 2)
-                CType(MyControlArrayObjetos.Item(2), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(2).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado7, Me, True, 7, 2)
-                CType(MyControlArrayObjetos.Item(3), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(3).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado9, Me, True, 9, 2)
-                CType(MyControlArrayObjetos.Item(4), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(4).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado11, Me, True, 11, 2)
-                CType(MyControlArrayObjetos.Item(5), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(5).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado13, Me, True, 13, 2)
-                CType(MyControlArrayObjetos.Item(6), Control).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(6).BackgroundImage = bmObjeto
                 Call MyControlArrayObjetos.AddObjeto(0, 95, Decorado16, Me, True, 16, 2)
-                CType(MyControlArrayObjetos.Item(7), Control).BackgroundImage = bmObjeto
-                CType(MyControlArrayObjetos.Item(0), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(1), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(2), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(3), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(4), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(5), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(6), Control).Name = 0
-                CType(MyControlArrayObjetos.Item(7), Control).Name = 0
+                MyControlArrayObjetos.Item(7).BackgroundImage = bmObjeto
+                MyControlArrayObjetos.Item(0).Name = 0
+                MyControlArrayObjetos.Item(1).Name = 0
+                MyControlArrayObjetos.Item(2).Name = 0
+                MyControlArrayObjetos.Item(3).Name = 0
+                MyControlArrayObjetos.Item(4).Name = 0
+                MyControlArrayObjetos.Item(5).Name = 0
+                MyControlArrayObjetos.Item(6).Name = 0
+                MyControlArrayObjetos.Item(7).Name = 0
                 '-----------------------------------------------------------------------------
                 '-----------------------------------------------------------------------------
         End Select

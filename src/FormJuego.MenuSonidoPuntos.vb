@@ -126,35 +126,33 @@ Partial Public Class FormJuego
     Private Sub Canciones(ByVal cancioncillas As Int16)
         'control para sonar la musica y cuando , cada int16 indica una cancion
         Dim Pista As String
-        Dim pista16 As Int16
-        pista16 = cancioncillas
 
-        Select Case pista16
-            Case CShort("1")
+        Select Case cancioncillas
+            Case 1
                     SonarCancion = 0
                     Pista = "DOS-bruce1.mid"
                     SonarMusica(Pista)
-            Case CShort("2")
+            Case 2
                     SonarCancion = 0
                     Pista = "DOS-bruce2.mid"
                     SonarMusica(Pista)
-            Case CShort("3")
+            Case 3
                     SonarCancion = 0
                     Pista = "DOS-bruce3.mid"
                     SonarMusica(Pista)
-            Case CShort("4")
+            Case 4
                     SonarCancion = 0
                     Pista = "gameover.mid"
                     SonarMusica(Pista)
-            Case CShort("5")
+            Case 5
                     SonarCancion = 0
                     Pista = "ValdazaMenu.mid"
                     SonarMusica(Pista)
-            Case CShort("6")
+            Case 6
                     SonarCancion = 0
                     Pista = "ValdazaJefe.mid"
                     SonarMusica(Pista)
-            Case CShort("7")
+            Case 7
                     SonarCancion = 0
                     Pista = "ValdazaFinal.mid"
                     SonarMusica(Pista)

@@ -54,7 +54,6 @@ Partial Public Class FormJuego
             ' Pestadopuente becomes 3 right after the image is set, so each bitmap is loaded once
             ' per state change rather than on every call.
             If Pestadopuente = 1 Or Pestadopuente = 2 Then
-                Dim IMGpuente As Bitmap
                 Dim ITEMpuente As Bitmap
                 Dim LOCpuente As String = APPpath & "graficos/puente2.bmp"
                 If Pestadopuente = 1 Then
@@ -109,7 +108,6 @@ Partial Public Class FormJuego
 
     End Sub
     Private Function BichoFinal(ByVal hostimagen As System.Drawing.Image, ByVal decoradoRefresco As Panel)
-        Dim IMG1 As Bitmap
         Dim IMG2 As Bitmap
         Dim grafico As Graphics
         Dim imagen As String
@@ -289,12 +287,10 @@ Partial Public Class FormJuego
 
     Private Sub ObjetosFASES(ByVal fase As Int16)
         ReciclarMemoria()
-        ' fase is Int16 while the case labels are strings; Visual Basic converts them to numbers
-        ' for the comparison.
         Select Case fase
-            Case "1"
+            Case 1
 
-            Case "2"
+            Case 2
                 'posicion suelo
                 If FarolasCogidas < 22 Then
                     ObjetosSuelos("cuerda1.bmp", "cuerda2.bmp", "cuerda3.bmp", 700, 120, Decorado7, Decorado8, Decorado9)
@@ -304,7 +300,7 @@ Partial Public Class FormJuego
                     borrarpared(100, Fase2)
                 End If
                 'end posicion suelo
-            Case "3"
+            Case 3
                 If FarolasCogidas < 358 Then
                     ObjetosParedes("cancilla.bmp", 15, 63, Decorado16, 1)
 
@@ -321,7 +317,7 @@ Partial Public Class FormJuego
                 If FarolasCogidas = 360 Then
                     borrarpared(400, Fase3)
                 End If
-            Case "4"
+            Case 4
                 If FarolasCogidas < 106 Then
                     ObjetosParedes("murocueva.bmp", 9, 60, Decorado10, 2)
                 End If
@@ -340,7 +336,7 @@ Partial Public Class FormJuego
 
                 End If
                 'End de posicion pared cueva
-            Case "5"
+            Case 5
                 If FarolasCogidas < 202 Then
                     ObjetosParedes("murocueva.bmp", 4, 40, Decorado5, 1)
                 End If
@@ -350,7 +346,7 @@ Partial Public Class FormJuego
                     borrarpared(300, Fase5)
                 End If
                 'Posicionpared cueva fase 5
-            Case "6"
+            Case 6
 
                 If FarolasCogidas < 305 Then
                     ObjetosParedes("murocueva.bmp", 29, -7, Decorado30, 4)
@@ -374,7 +370,7 @@ Partial Public Class FormJuego
                     borrarpared(320, Fase6)
                 End If
                 'Posicion de cueva fase 6
-            Case "7"
+            Case 7
                 If FarolasCogidas < 322 Then
                     ObjetosParedes("murocueva.bmp", 0, 70, Decorado1, 5)
                 End If
@@ -411,7 +407,7 @@ Partial Public Class FormJuego
                     borrarpared(335, Fase7)
                 End If
 
-            Case "8"
+            Case 8
                 If FarolasCogidas < 336 Then
                     ObjetosParedes("murocueva.bmp", 9, -46, Decorado10, 2)
                 End If
@@ -429,7 +425,7 @@ Partial Public Class FormJuego
                 If FarolasCogidas = 339 Then
                     borrarpared(350, Fase8)
                 End If
-            Case "9"
+            Case 9
                 If FarolasCogidas < 357 Then ObjetosParedes("murocueva.bmp", 16, 100, Decorado17, 2)
                 If FarolasCogidas < 357 Then ObjetosParedes("murocueva.bmp", 0, -80, Decorado1, 2)
 
@@ -437,7 +433,7 @@ Partial Public Class FormJuego
                     borrarpared(358, Fase9)
                 End If
 
-            Case "10"
+            Case 10
                 If FarolasCogidas < 401 Then
                     ObjetosParedes("cancilla.bmp", 15, 63, Decorado16, 3)
                 End If
@@ -456,14 +452,14 @@ Partial Public Class FormJuego
 
                 ' Level 10 also steps the moving bridge on every call.
                 ObjetoPuente()
-            Case "11"
+            Case 11
                 If FarolasCogidas < 405 Then
                     ObjetosParedes("paloscastillo.bmp", 31, 36, Decorado32, 1)
                 End If
                 If FarolasCogidas = 405 Then
                     borrarpared(406, Fase11)
                 End If
-            Case "12"
+            Case 12
                 If FarolasCogidas < 415 Then
                     ObjetosParedes("paloscastillou.bmp", 6, 0, Decorado7, 2)
                 End If
@@ -473,7 +469,7 @@ Partial Public Class FormJuego
                 If FarolasCogidas = 415 Then
                     borrarpared(500, Fase12)
                 End If
-            Case "13"
+            Case 13
                 If FarolasCogidas < 410 Then
                     ObjetosParedes("paloscastillou.bmp", 0, -38, Decorado1, 2)
                 End If
@@ -483,7 +479,7 @@ Partial Public Class FormJuego
                 If FarolasCogidas = 410 Then
                     borrarpared(411, Fase13)
                 End If
-            Case "14"
+            Case 14
                 If FarolasCogidas < 503 Then
                     ObjetosParedes("paloscastillou.bmp", 0, -38, Decorado1, 2)
                 End If
@@ -493,11 +489,11 @@ Partial Public Class FormJuego
                 If FarolasCogidas = 503 Then
                     borrarpared(504, Fase14)
                 End If
-            Case "15"
+            Case 15
                 ' Level 15 sets the count to 600, the base that level 16's thresholds 602, 605 and
                 ' 608 count from.
                 FarolasCogidas = 600
-            Case "16"
+            Case 16
                 If FarolasCogidas < 602 Then
                     ObjetosParedes("palotorre.bmp", 22, 0, Decorado23, 5)
                 End If
@@ -525,7 +521,7 @@ Partial Public Class FormJuego
                 If FarolasCogidas = 608 Then
                     borrarpared(609, Fase16)
                 End If
-            Case "18"
+            Case 18
 
                 ' ObjetoPintado is 8 here, 15 in level 19 and 12 in level 20, each equal to the
                 ' number of calls in its case. That lets every decoration draw once before the
@@ -538,7 +534,7 @@ Partial Public Class FormJuego
                 ObjetosFinal("colum.bmp", 0, 0, Decorado30, 8, False)
                 ObjetosFinal("colum.bmp", 0, -36, Decorado16, 8, False)
                 ObjetosFinal("colum.bmp", 0, 0, Decorado32, 8, False)
-            Case "19"
+            Case 19
                 ObjetosFinal("vidriera.bmp", 4, 30, Decorado30, 15, True)
                 ObjetosFinal("vidriera.bmp", 4, 30, Decorado25, 15, False)
                 ObjetosFinal("vidriera.bmp", 4, 30, Decorado20, 15, False)
@@ -556,7 +552,7 @@ Partial Public Class FormJuego
                 ObjetosFinal("colum.bmp", 0, 0, Decorado20, 15, False)
 
 
-            Case "20"
+            Case 20
                 ObjetosFinal("vidriera.bmp", 4, 30, Decorado29, 12, False)
                 ObjetosFinal("vidriera.bmp", 4, 30, Decorado28, 12, True)
                 ObjetosFinal("cancilla.bmp", 5, 30, Decorado21, 12, False)
@@ -638,7 +634,6 @@ Partial Public Class FormJuego
             Dim ITEMpuente As Bitmap
 
 
-            Dim IMG1paint As Bitmap
             Dim IMG3 As Bitmap
             Dim grafico3 As Graphics
             Dim ARCHIVOgo1 As String = APPpath & "graficos/G_O1.bmp"
@@ -762,8 +757,6 @@ Partial Public Class FormJuego
             Decorado28.BackgroundImage = IMG7
             grafico7.Dispose()
             ARCHIVOgo7 = Nothing
-            Dim IMGnula As Image
-            IMGnula = Nothing
             Canciones(4)
 
             ' Pause: 10000 × 10000 gives 100 million empty passes that hold the calling thread

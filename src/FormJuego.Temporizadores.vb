@@ -450,7 +450,6 @@ Partial Public Class FormJuego
             filename = APPpath & "graficos/pajaros" & TimeObjArray & ".bmp"
             If TimeObjArray >= 2 Then TimeObjArray = 0
             DiboPajaro = New Bitmap(Image.FromFile(filename, False))
-            Image.IsAlphaPixelFormat(50)
             DiboPajaro.MakeTransparent(Color.Magenta)
             If FASE = 1 Then
                 MyControlArrayObjetos.item(0).BackgroundImage = DiboPajaro

@@ -1,7 +1,5 @@
 Option Strict Off
 Option Explicit On 
-Imports System.Threading
-Imports System.Buffer
 
 Partial Public Class FormJuego
     Inherits System.Windows.Forms.Form

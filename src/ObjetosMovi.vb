@@ -72,16 +72,16 @@ Public Class ObjetosMovi
             posz = 2000
         End If
 
-        objeto.Top = CInt(y)
-        objeto.Left = CInt(x)
+        objeto.Top = y
+        objeto.Left = x
         ' These sizes replace the 24 by 24 set above. Id 2 is 25 wide by 82 tall, id 4 is 20
         ' by 40, and every other id is 40 wide by 20 tall.
-        If CShort(IdObjeto) = 2 Then
+        If IdObjeto = 2 Then
             objeto.Height = 82
             objeto.Width = 25
 
 
-        ElseIf CShort(IdObjeto) = 4 Then
+        ElseIf IdObjeto = 4 Then
             objeto.Height = 40
             objeto.Width = 20
         Else
@@ -89,7 +89,7 @@ Public Class ObjetosMovi
             objeto.Width = 40
         End If
 
-        objeto.AccessibleName = CType(CShort(posX + posz), String)
+        objeto.AccessibleName = CType(posX + posz, String)
         'posX
         objeto.AccessibleDescription = CType(IdObjeto, String)
         'idobjeto
@@ -114,9 +114,7 @@ Public Class ObjetosMovi
     ''' CShort throws OverflowException past 32767 items.
     ''' </summary>
     Function contador() As Object
-        Dim Valor As Short
-        Valor = CShort(Count)
-        Return CType(Valor, Object)
+        Return CShort(Count)
     End Function
 
     ' Remove an objeto from collection
