@@ -1,10 +1,5 @@
 Partial Public Class FormJuego
     Inherits System.Windows.Forms.Form
-    'Declaracion de Variables.
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     Private Sub BRUCEenKO()
         BruceResucitar = BruceResucitar + 1

@@ -1,13 +1,5 @@
 Partial Public Class FormJuego
     Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
-
-
-
-#End Region
-
-
-
 #Region "rodillo z"
 
 
@@ -200,7 +192,7 @@ CTARRES:
             ' count on getting a fresh image.
             RodilloOBJ = New Bitmap(TempDecoradoX)
             Dim grafx As System.Drawing.Graphics = Graphics.FromImage(RodilloOBJ)
-            grafx.DrawImage(CType(TEMP, Image), lrodillo - longitud, AltoY)
+            grafx.DrawImage(TEMP, lrodillo - longitud, AltoY)
             grafx.Dispose()
         Else
             RodilloOBJ = TempDecoradoX
@@ -333,7 +325,7 @@ CTARRES2:
 
             rodillo2OBJ = New Bitmap(TempDecoradoX)
             Dim grafx As System.Drawing.Graphics = Graphics.FromImage(rodillo2OBJ)
-            grafx.DrawImage(CType(TEMP, Image), lrodillo2 - longitud, AltoY)
+            grafx.DrawImage(TEMP, lrodillo2 - longitud, AltoY)
             grafx.Dispose()
         Else
             rodillo2OBJ = TempDecoradoX
@@ -469,7 +461,7 @@ CTARRES2:
 
             rodillo3OBJ = New Bitmap(TempDecoradoX)
             Dim grafx As System.Drawing.Graphics = Graphics.FromImage(rodillo3OBJ)
-            grafx.DrawImage(CType(TEMP, Image), lRodillo3 - longitud, AltoY)
+            grafx.DrawImage(TEMP, lRodillo3 - longitud, AltoY)
             grafx.Dispose()
         Else
             rodillo3OBJ = TempDecoradoX
@@ -580,7 +572,7 @@ CTARRES2:
 
             rodillo4OBJ = New Bitmap(TempDecoradoX)
             Dim grafx As System.Drawing.Graphics = Graphics.FromImage(rodillo4OBJ)
-            grafx.DrawImage(CType(TEMP, Image), lRodillo4 - longitud, AltoY)
+            grafx.DrawImage(TEMP, lRodillo4 - longitud, AltoY)
             grafx.Dispose()
         Else
             rodillo4OBJ = TempDecoradoX
@@ -726,7 +718,7 @@ CTARRES2:
 
             rodillo5OBJ = New Bitmap(TempDecoradoX)
             Dim grafx As System.Drawing.Graphics = Graphics.FromImage(rodillo5OBJ)
-            grafx.DrawImage(CType(TEMP, Image), lrodillo5 - longitud, AltoY)
+            grafx.DrawImage(TEMP, lrodillo5 - longitud, AltoY)
             grafx.Dispose()
         Else
             rodillo5OBJ = TempDecoradoX

@@ -3,10 +3,6 @@ Option Explicit On
 
 Partial Public Class FormJuego
     Inherits System.Windows.Forms.Form
-#Region " Código generado por el Diseñador de Windows Forms "
-
-#End Region
-
     ''' <summary>
     ''' Main game tick. Order matters: animate, gravity and wall/floor resolution, screen exits,
     ''' enemy chase or knockout, then Bruce's attacks.
