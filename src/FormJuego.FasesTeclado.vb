@@ -156,7 +156,7 @@ Partial Public Class FormJuego
 		' images held in the HostImage fields are simply replaced by CargarHostimage.
 		If FASE = 18 Or FASE = 19 Or FASE = 20 Then
 			
-			Lbichofinal = 0
+			LbichoFinal = 0
 			CargarFaseFinales()
 		End If
 		

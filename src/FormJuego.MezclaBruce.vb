@@ -14,7 +14,7 @@ Partial Public Class FormJuego
 
         'atribuimos las imagenes fijas a cada decorado
         '-------------------------------------------------
-        PosicionaMientos()
+        Posicionamientos()
         ' Each Fondo starts out as the very same object as its host image. Every sprite overlay
         ' below draws on a new Bitmap copied from the current Fondo, never on Fondo itself, so the
         ' host images stay unpainted. That is what lets the reference test at the end tell a
@@ -56,7 +56,7 @@ Partial Public Class FormJuego
         ' The GO object goes onto tile 31 before any sprite, so sprites are drawn over it.
         If GoActivo = True Then
 
-            Fondo31 = objetoGO(HostImage31, Decorado31)
+            Fondo31 = ObjetoGO(HostImage31, Decorado31)
         End If
         ' Phases 18 to 20 only. Tile 16 gets the final enemy before the sprites, so it lies under
         ' them. Both calls take the host image, which at this point is still the same object as
@@ -64,7 +64,7 @@ Partial Public Class FormJuego
         ' even with no sprite on it.
         If FASE > 17 And FASE < 21 Then
 
-            Fondo16 = bichoFinal(HostImage16, Decorado16)
+            Fondo16 = BichoFinal(HostImage16, Decorado16)
 
         End If
         '------------------------------------------------------------

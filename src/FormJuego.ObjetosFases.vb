@@ -136,25 +136,25 @@ Partial Public Class FormJuego
             IMG2.MakeTransparent(Color.Magenta)
             grafico = Graphics.FromImage(IMG2)
 
-            ' The boss is drawn at Lbichofinal, 40 + Tbichofinal on a copy, so hostimagen keeps
+            ' The boss is drawn at LbichoFinal, 40 + TbichoFinal on a copy, so hostimagen keeps
             ' its own pixels.
-            grafico.DrawImage(IMG1pintar, 0 + Lbichofinal, 40 + Tbichofinal)
+            grafico.DrawImage(IMG1pintar, 0 + LbichoFinal, 40 + TbichoFinal)
             grafico.Dispose()
 
             ' Entry phase: in FASE 18 or 19, once the hero reaches x 400 and SFASE is not 19, the
             ' boss slides right 1 px per call up to 100. No hits are tested during this phase.
             If (FASE = 18 Or FASE = 19) And Lbruce >= 400 And SFASE <> 19 Then
-                Lbichofinal += 1
-                If Lbichofinal >= 100 Then
-                    Lbichofinal = 100
+                LbichoFinal += 1
+                If LbichoFinal >= 100 Then
+                    LbichoFinal = 100
                 End If
             Else
 
 
                 ' A hit needs the hero 540 to 580 px right of the boss, his top within
-                ' Tbichofinal..Tbichofinal+48, and a kick. KObichofinal blocks further hits until
+                ' TbichoFinal..TbichoFinal+48, and a kick. KObichofinal blocks further hits until
                 ' the knockback ends.
-                If Lbruce >= Lbichofinal + 540 And Lbruce <= Lbichofinal + 580 And Tbruce >= Tbichofinal And Tbruce <= Tbichofinal + 48 And patada = True And KObichofinal = False Then
+                If Lbruce >= LbichoFinal + 540 And Lbruce <= LbichoFinal + 580 And Tbruce >= TbichoFinal And Tbruce <= TbichoFinal + 48 And patada = True And KObichofinal = False Then
                     playsonido(14)
                     VidaBichoFinal -= 1
                     KObichofinal = True
@@ -163,13 +163,13 @@ Partial Public Class FormJuego
                     If VidaBichoFinal > 0 Then
                         ' Knockback moves 5 px per call. The sound window 40..45 is 6 px wide, so
                         ' it fires once or twice depending on where the push started.
-                        Lbichofinal += 5
-                        If Lbichofinal >= 40 And Lbichofinal <= 45 Then
+                        LbichoFinal += 5
+                        If LbichoFinal >= 40 And LbichoFinal <= 45 Then
                             playsonido(20)
                         End If
                         ' Requiring the kick to be released keeps a held kick from scoring again
                         ' on the next call.
-                        If Lbichofinal >= 60 And patada = False Then
+                        If LbichoFinal >= 60 And patada = False Then
                             KObichofinal = False
                         End If
                     Else
@@ -177,29 +177,29 @@ Partial Public Class FormJuego
                         ' At zero life the boss sinks 1 px per call. The sound plays at each
                         ' multiple of 10 from 30 to 110 that it passes, and BichoFinalMuerto is
                         ' set at 150.
-                        If Tbichofinal = 80 Or Tbichofinal = 90 Or Tbichofinal = 100 Or Tbichofinal = 110 Or Tbichofinal = 40 Or Tbichofinal = 30 Or Tbichofinal = 50 Or Tbichofinal = 60 Or Tbichofinal = 70 Then
+                        If TbichoFinal = 80 Or TbichoFinal = 90 Or TbichoFinal = 100 Or TbichoFinal = 110 Or TbichoFinal = 40 Or TbichoFinal = 30 Or TbichoFinal = 50 Or TbichoFinal = 60 Or TbichoFinal = 70 Then
                             playsonido(20)
                         End If
-                        Tbichofinal += 1
+                        TbichoFinal += 1
 
-                        If Tbichofinal >= 150 Then
+                        If TbichoFinal >= 150 Then
                             BichoFinalMuerto = True
                         End If
                     End If
                 Else
 
                     ' Idle movement bobs vertically between 0 and 50 and drifts horizontally
-                    ' between 0 and 10. After a knockback Lbichofinal is at least 60, so the boss
+                    ' between 0 and 10. After a knockback LbichoFinal is at least 60, so the boss
                     ' walks back 1 px per call, taking 60 calls from 60 to 0.
-                    If Lbichofinal >= 10 Then Ltopebichofinal = False
-                    If Ttopebichofinal = True Then Tbichofinal += 1
-                    If Ttopebichofinal = False Then Tbichofinal -= 1
-                    If Tbichofinal >= 50 Then Ttopebichofinal = False
-                    If Tbichofinal <= 0 Then Ttopebichofinal = True
+                    If LbichoFinal >= 10 Then Ltopebichofinal = False
+                    If Ttopebichofinal = True Then TbichoFinal += 1
+                    If Ttopebichofinal = False Then TbichoFinal -= 1
+                    If TbichoFinal >= 50 Then Ttopebichofinal = False
+                    If TbichoFinal <= 0 Then Ttopebichofinal = True
 
-                    If Ltopebichofinal = True Then Lbichofinal += 1
-                    If Ltopebichofinal = False Then Lbichofinal -= 1
-                    If Lbichofinal <= 0 Then Ltopebichofinal = True
+                    If Ltopebichofinal = True Then LbichoFinal += 1
+                    If Ltopebichofinal = False Then LbichoFinal -= 1
+                    If LbichoFinal <= 0 Then Ltopebichofinal = True
                 End If
             End If
 

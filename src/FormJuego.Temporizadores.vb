@@ -448,14 +448,14 @@ Partial Public Class FormJuego
             DiboPajaro = New Bitmap(Image.FromFile(filename, False))
             DiboPajaro.MakeTransparent(Color.Magenta)
             If FASE = 1 Then
-                MyControlArrayObjetos.item(0).BackgroundImage = DiboPajaro
+                MyControlArrayObjetos.Item(0).BackgroundImage = DiboPajaro
             End If
 
             If FASE = 3 Then
-                MyControlArrayObjetos.item(0).BackgroundImage = DiboPajaro
-                MyControlArrayObjetos.item(1).BackgroundImage = DiboPajaro
-                MyControlArrayObjetos.item(2).BackgroundImage = DiboPajaro
-                MyControlArrayObjetos.item(3).BackgroundImage = DiboPajaro
+                MyControlArrayObjetos.Item(0).BackgroundImage = DiboPajaro
+                MyControlArrayObjetos.Item(1).BackgroundImage = DiboPajaro
+                MyControlArrayObjetos.Item(2).BackgroundImage = DiboPajaro
+                MyControlArrayObjetos.Item(3).BackgroundImage = DiboPajaro
             End If
             DiboPajaro = Nothing
         End If
@@ -476,25 +476,25 @@ Partial Public Class FormJuego
             ' Every item access is guarded by the count, so a screen with fewer bridges takes only
             ' the lower steps.
             lunghezza = MyControlArrayObjetos.contador
-            If lunghezza >= 1 Then MyControlArrayObjetos.item(0).BackgroundImage = DibLaser
-            If lunghezza >= 2 Then MyControlArrayObjetos.item(1).BackgroundImage = DibLaser
-            If lunghezza >= 3 Then MyControlArrayObjetos.item(2).BackgroundImage = DibLaser
+            If lunghezza >= 1 Then MyControlArrayObjetos.Item(0).BackgroundImage = DibLaser
+            If lunghezza >= 2 Then MyControlArrayObjetos.Item(1).BackgroundImage = DibLaser
+            If lunghezza >= 3 Then MyControlArrayObjetos.Item(2).BackgroundImage = DibLaser
 
 
             ' Screen 6 shows only the first three bridges.
             If FASE <> 6 Then
-                If lunghezza >= 4 Then MyControlArrayObjetos.item(3).BackgroundImage = DibLaser
-                If lunghezza >= 5 Then MyControlArrayObjetos.item(4).BackgroundImage = DibLaser
-                If lunghezza >= 6 Then MyControlArrayObjetos.item(5).BackgroundImage = DibLaser
-                If lunghezza >= 7 Then MyControlArrayObjetos.item(6).BackgroundImage = DibLaser
+                If lunghezza >= 4 Then MyControlArrayObjetos.Item(3).BackgroundImage = DibLaser
+                If lunghezza >= 5 Then MyControlArrayObjetos.Item(4).BackgroundImage = DibLaser
+                If lunghezza >= 6 Then MyControlArrayObjetos.Item(5).BackgroundImage = DibLaser
+                If lunghezza >= 7 Then MyControlArrayObjetos.Item(6).BackgroundImage = DibLaser
             End If
 
 
             ' The first step leaves Pestadopuente at 66 with TimeObjArray still at 2. On screens
             ' 6, 7 and 8 the step below for that screen therefore runs in the same call.
             If Pestadopuente >= 50 And Pestadopuente <= 65 And TimeObjArray = 2 Then
-                If lunghezza >= 1 Then MyControlArrayObjetos.item(0).Visible = False
-                If lunghezza >= 2 Then MyControlArrayObjetos.item(1).Visible = False
+                If lunghezza >= 1 Then MyControlArrayObjetos.Item(0).Visible = False
+                If lunghezza >= 2 Then MyControlArrayObjetos.Item(1).Visible = False
                 Pestadopuente = 66
                 playsonido(11)
             End If
@@ -502,30 +502,30 @@ Partial Public Class FormJuego
             ' Setting the counter to 111 or 81 skips the generic steps that follow, so screens 6
             ' and 8 hide only bridges 0 to 2 and screen 7 only bridges 0 to 3.
             If FASE = 6 And Pestadopuente >= 66 And Pestadopuente <= 76 And TimeObjArray = 2 Then
-                If lunghezza >= 3 Then MyControlArrayObjetos.item(2).Visible = False
+                If lunghezza >= 3 Then MyControlArrayObjetos.Item(2).Visible = False
                 Pestadopuente = 111
             End If
             If FASE = 7 And Pestadopuente >= 66 And Pestadopuente <= 76 And TimeObjArray = 2 Then
-                If lunghezza >= 3 Then MyControlArrayObjetos.item(2).Visible = False
-                If lunghezza >= 4 Then MyControlArrayObjetos.item(3).Visible = False
+                If lunghezza >= 3 Then MyControlArrayObjetos.Item(2).Visible = False
+                If lunghezza >= 4 Then MyControlArrayObjetos.Item(3).Visible = False
                 Pestadopuente = 81
             End If
             If FASE = 8 And Pestadopuente >= 66 And Pestadopuente <= 76 And TimeObjArray = 2 Then
-                If lunghezza >= 3 Then MyControlArrayObjetos.item(2).Visible = False
+                If lunghezza >= 3 Then MyControlArrayObjetos.Item(2).Visible = False
                 Pestadopuente = 111
             End If
 
 
             If Pestadopuente >= 70 And Pestadopuente <= 80 And TimeObjArray = 2 Then
-                If lunghezza >= 3 Then MyControlArrayObjetos.item(2).Visible = False
-                If lunghezza >= 4 Then MyControlArrayObjetos.item(3).Visible = False
+                If lunghezza >= 3 Then MyControlArrayObjetos.Item(2).Visible = False
+                If lunghezza >= 4 Then MyControlArrayObjetos.Item(3).Visible = False
                 Pestadopuente = 81
                 playsonido(11)
             End If
             If Pestadopuente >= 85 And Pestadopuente <= 110 And TimeObjArray = 2 Then
-                If lunghezza >= 5 Then MyControlArrayObjetos.item(4).Visible = False
-                If lunghezza >= 6 Then MyControlArrayObjetos.item(5).Visible = False
-                If lunghezza >= 7 Then MyControlArrayObjetos.item(6).Visible = False
+                If lunghezza >= 5 Then MyControlArrayObjetos.Item(4).Visible = False
+                If lunghezza >= 6 Then MyControlArrayObjetos.Item(5).Visible = False
+                If lunghezza >= 7 Then MyControlArrayObjetos.Item(6).Visible = False
                 Pestadopuente = 111
                 playsonido(11)
             End If
@@ -537,13 +537,13 @@ Partial Public Class FormJuego
             ' Every bridge is restored and the cycle starts again from 0.
             If Pestadopuente >= 124 Then
                 playsonido(11)
-                If lunghezza >= 1 Then MyControlArrayObjetos.item(0).Visible = True
-                If lunghezza >= 2 Then MyControlArrayObjetos.item(1).Visible = True
-                If lunghezza >= 3 Then MyControlArrayObjetos.item(2).Visible = True
-                If lunghezza >= 4 Then MyControlArrayObjetos.item(3).Visible = True
-                If lunghezza >= 5 Then MyControlArrayObjetos.item(4).Visible = True
-                If lunghezza >= 6 Then MyControlArrayObjetos.item(5).Visible = True
-                If lunghezza >= 7 Then MyControlArrayObjetos.item(6).Visible = True
+                If lunghezza >= 1 Then MyControlArrayObjetos.Item(0).Visible = True
+                If lunghezza >= 2 Then MyControlArrayObjetos.Item(1).Visible = True
+                If lunghezza >= 3 Then MyControlArrayObjetos.Item(2).Visible = True
+                If lunghezza >= 4 Then MyControlArrayObjetos.Item(3).Visible = True
+                If lunghezza >= 5 Then MyControlArrayObjetos.Item(4).Visible = True
+                If lunghezza >= 6 Then MyControlArrayObjetos.Item(5).Visible = True
+                If lunghezza >= 7 Then MyControlArrayObjetos.Item(6).Visible = True
                 Pestadopuente = 0
             End If
 
