@@ -582,25 +582,23 @@ Partial Public Class FormJuego
         ' OBJdecorado unchanged.
         ctObjeto += 1
         If ctObjeto >= 5 And ctObjeto <= 15 Then
-            Dim ITEMpuente As Bitmap
-            Dim IMGpuente As Bitmap
-            Dim LOCpuente As String = APPpath & "graficos/goo.bmp"
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(LOCpuente, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
-            IMGpuente = New Bitmap(OBJdecorado)
+            Dim ITEMgo As Bitmap
+            Dim IMGgo As Bitmap
+            Dim LOCgo As String = APPpath & "graficos/goo.bmp"
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(LOCgo, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
+            IMGgo = New Bitmap(OBJdecorado)
 
             ' White is made transparent on the copy here, while goo.bmp drops magenta.
-            IMGpuente.MakeTransparent(Color.White)
+            IMGgo.MakeTransparent(Color.White)
             Dim grafico As Graphics
-            Dim IMG As Image
 
-            grafico = Graphics.FromImage(IMGpuente)
-            grafico.DrawImage(ITEMpuente, 0, 0)
-            IMG = IMGpuente
+            grafico = Graphics.FromImage(IMGgo)
+            grafico.DrawImage(ITEMgo, 0, 0)
             grafico.Dispose()
-            LOCpuente = Nothing
-            ITEMpuente = Nothing
-            OBJdecorado = (IMG)
+            LOCgo = Nothing
+            ITEMgo = Nothing
+            OBJdecorado = IMGgo
             ' Sound 13 plays only on the first overlay call of each cycle.
             If ctObjeto = 5 Then
                 playsonido(13)
@@ -631,7 +629,7 @@ Partial Public Class FormJuego
             Dim IMG2 As Bitmap
             Dim grafico As Graphics
 
-            Dim ITEMpuente As Bitmap
+            Dim ITEMgo As Bitmap
 
 
             Dim IMG3 As Bitmap
@@ -639,8 +637,8 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo1 As String = APPpath & "graficos/G_O1.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo1, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo1, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             ' G_O1 to G_O7 go on Decorado22 to Decorado28, each at y 120. The panel copy drops
@@ -648,7 +646,7 @@ Partial Public Class FormJuego
             IMG1 = New Bitmap(Decorado22.BackgroundImage)
             IMG1.MakeTransparent(Color.White)
             grafico = Graphics.FromImage(IMG1)
-            grafico.DrawImage(ITEMpuente, 0, 120)
+            grafico.DrawImage(ITEMgo, 0, 120)
             Decorado22.BackgroundImage = IMG1
             grafico.Dispose()
             ARCHIVOgo1 = Nothing
@@ -658,14 +656,14 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo2 As String = APPpath & "graficos/G_O2.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo2, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo2, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             IMG2 = New Bitmap(Decorado23.BackgroundImage)
             IMG2.MakeTransparent(Color.White)
             grafico = Graphics.FromImage(IMG2)
-            grafico.DrawImage(ITEMpuente, 0, 120)
+            grafico.DrawImage(ITEMgo, 0, 120)
             Decorado23.BackgroundImage = IMG2
             grafico.Dispose()
             ARCHIVOgo2 = Nothing
@@ -674,14 +672,14 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo3 As String = APPpath & "graficos/G_O3.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo3, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo3, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             IMG3 = New Bitmap(Decorado24.BackgroundImage)
             IMG3.MakeTransparent(Color.White)
             grafico3 = Graphics.FromImage(IMG3)
-            grafico3.DrawImage(ITEMpuente, 0, 120)
+            grafico3.DrawImage(ITEMgo, 0, 120)
             Decorado24.BackgroundImage = IMG3
             grafico3.Dispose()
             ARCHIVOgo3 = Nothing
@@ -692,14 +690,14 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo4 As String = APPpath & "graficos/G_O4.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo4, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo4, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             IMG4 = New Bitmap(Decorado25.BackgroundImage)
             IMG4.MakeTransparent(Color.White)
             grafico4 = Graphics.FromImage(IMG4)
-            grafico4.DrawImage(ITEMpuente, 0, 120)
+            grafico4.DrawImage(ITEMgo, 0, 120)
             Decorado25.BackgroundImage = IMG4
             grafico4.Dispose()
             ARCHIVOgo4 = Nothing
@@ -710,14 +708,14 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo5 As String = APPpath & "graficos/G_O5.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo5, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo5, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             IMG5 = New Bitmap(Decorado26.BackgroundImage)
             IMG5.MakeTransparent(Color.White)
             grafico5 = Graphics.FromImage(IMG5)
-            grafico5.DrawImage(ITEMpuente, 0, 120)
+            grafico5.DrawImage(ITEMgo, 0, 120)
             Decorado26.BackgroundImage = IMG5
             grafico5.Dispose()
             ARCHIVOgo5 = Nothing
@@ -728,14 +726,14 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo6 As String = APPpath & "graficos/G_O6.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo6, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo6, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             IMG6 = New Bitmap(Decorado27.BackgroundImage)
             IMG6.MakeTransparent(Color.White)
             grafico6 = Graphics.FromImage(IMG6)
-            grafico6.DrawImage(ITEMpuente, 0, 120)
+            grafico6.DrawImage(ITEMgo, 0, 120)
             Decorado27.BackgroundImage = IMG6
             grafico6.Dispose()
             ARCHIVOgo6 = Nothing
@@ -746,14 +744,14 @@ Partial Public Class FormJuego
             Dim ARCHIVOgo7 As String = APPpath & "graficos/G_O7.bmp"
 
 
-            ITEMpuente = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo7, False))
-            ITEMpuente.MakeTransparent(Color.Magenta)
+            ITEMgo = New Bitmap(System.Drawing.Bitmap.FromFile(ARCHIVOgo7, False))
+            ITEMgo.MakeTransparent(Color.Magenta)
 
 
             IMG7 = New Bitmap(Decorado28.BackgroundImage)
             IMG7.MakeTransparent(Color.White)
             grafico7 = Graphics.FromImage(IMG7)
-            grafico7.DrawImage(ITEMpuente, 0, 120)
+            grafico7.DrawImage(ITEMgo, 0, 120)
             Decorado28.BackgroundImage = IMG7
             grafico7.Dispose()
             ARCHIVOgo7 = Nothing

@@ -14,7 +14,6 @@ Partial Public Class FormJuego
         Dim TEMP As System.Drawing.Bitmap
         Dim ELRODILLO As Int16
         Dim longitud As Int16 = 0
-1:
         ' And binds tighter than Or, so this reads (FASE = 8 And FarolasCogidas >= 334) Or FASE =
         ' 20. In those cases the hazard runs right to left and wraps from 0 back to 620. Otherwise
         ' it runs left to right and wraps from 620 back to 0.
@@ -46,7 +45,6 @@ Partial Public Class FormJuego
 
         End If
         longitud = 40 * xN
-CTARRES:
         ' ctarodillo ends as the highest threshold reached, which is longitud \ 40 + 1, capped at
         ' 15. For example, longitud 120 gives 4. A negative longitud leaves it at its previous
         ' value.
@@ -211,7 +209,6 @@ CTARRES:
             lrodillo2 = 0
         End If
         longitud = 40 * xN
-CTARRES2:
         If longitud >= 0 Then
             ctarodillo2 = 1
 
@@ -344,7 +341,6 @@ CTARRES2:
 
         End If
         longitud = 40 * xN
-CTARRES2:
         If longitud >= 0 Then
             ctaRodillo3 = 1
 
@@ -483,7 +479,6 @@ CTARRES2:
         End If
 
         longitud = 40 * xN
-CTARRES2:
         If longitud >= 0 Then
             ctaRodillo4 = 1
         End If
@@ -600,7 +595,6 @@ CTARRES2:
             End If
         End If
         longitud = 40 * xN
-CTARRES2:
         If longitud >= 0 Then
             ctarodillo5 = 1
 
